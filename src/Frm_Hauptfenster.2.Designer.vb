@@ -1,0 +1,50 @@
+Partial Class Frm_Hauptfenster
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents picturebox_obsaLio As PictureBox
+    Friend WithEvents btn_backoffice As Button
+    Friend WithEvents ListView_Buchung As ListView
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TextBox_Artikelbezeichnung As TextBox
+    Friend WithEvents TextBox_Zusatztext As TextBox
+    Friend WithEvents TextBox_Preis As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents TextBox_Menge As TextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TextBox_Kunde As TextBox
+    Friend WithEvents ComboBox_Steuersatz As ComboBox
+    Friend WithEvents btn_buchen As Button
+    Friend WithEvents btn_barzahlung As Button
+    Friend WithEvents btn_kartenzahlung As Button
+    Friend WithEvents btn_ueberweisung As Button
+    Friend WithEvents Panel_weiss_oben As Panel
+    Friend WithEvents Label10 As Label
+    Friend WithEvents lbl_auswahl As Label
+    Friend WithEvents btn_tastatur As Button
+    Friend WithEvents btn_steuer2 As Button
+    Friend WithEvents btn_steuer1 As Button
+    Friend WithEvents btn_steuer3 As Button
+    Friend WithEvents Button_Gutschein As Button
+    Friend WithEvents Panel_Schalter_oben As Panel
+    Friend WithEvents btn_steuer4 As Button
+    Friend WithEvents ListView_Artikel As ListView
+    Friend WithEvents Label_Gesamtsumme As Label
+    Friend WithEvents Button_Nachdruck As Button
+    Friend WithEvents Panel_Zahlarten As Panel
+    Friend WithEvents ImageList1 As ImageList
+    Friend WithEvents ContextMenuStrip_Artikel As ContextMenuStrip
+    Friend WithEvents ArtikeltasteKonfigurierenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ArtikeltasteLöschenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NeueArtikeltasteErstellenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PictureBox_Suche As PictureBox
+    Friend WithEvents TextBox_Suche As TextBox
+    Friend WithEvents Button_Artikel As Button
+    Friend WithEvents Button_History As Button
+    Friend WithEvents Button_Rabatt As Button
+    Friend WithEvents PictureBox_Kundensuche As PictureBox
+    Friend WithEvents Label_Info As Label
+    Friend WithEvents NachVorVerschiebenToolStripMenuItem As ToolStripMenuItem
+End Class

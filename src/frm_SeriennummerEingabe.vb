@@ -25,7 +25,7 @@ Public Class frm_SeriennummerEingabe
         TextBox_1.Text = Mid(Programmseriennummer.Seriennummer, 1, 5)
         TextBox_2.Text = Mid(Programmseriennummer.Seriennummer, 7, 8)
         TextBox_3.Text = Mid(Programmseriennummer.Seriennummer, 16, 2)
-        lbl_DongleNummer.Text = Right("0000000" & Programmseriennummer.DongleSeriennummerAusHardware.ToString, 8)
+        lbl_DongleNummer.Text = Strings.Right("0000000" & Programmseriennummer.DongleSeriennummerAusHardware.ToString, 8)
     End Sub
 
     Private Sub TextBox_1_Click(sender As Object, e As EventArgs)
@@ -79,10 +79,10 @@ Public Class frm_SeriennummerEingabe
         '--------------------------------------------------------------------------------------------------------
         '-- Plausib 3. Stufe
         '--------------------------------------------------------------------------------------------------------
-        Programmseriennummer.Prefix5Stellig = CInt(Left(Programmseriennummer.Seriennummer, 5))
+        Programmseriennummer.Prefix5Stellig = CInt(Strings.Left(Programmseriennummer.Seriennummer, 5))
         Programmseriennummer.DongleSeriennummer = CInt(Mid(Programmseriennummer.Seriennummer, 7, 8))
         Programmseriennummer.Pruefsumme = CInt(Mid(Programmseriennummer.Seriennummer, 16, 2))
-        Dim Produktsumme As Integer = CInt(Right(CStr((Programmseriennummer.DongleSeriennummer Mod Programmseriennummer.Prefix5Stellig)), 2))
+        Dim Produktsumme As Integer = CInt(Strings.Right(CStr((Programmseriennummer.DongleSeriennummer Mod Programmseriennummer.Prefix5Stellig)), 2))
         If Produktsumme <> Programmseriennummer.Pruefsumme Then
             MsgBox("Die eingegebene Nutzungslizenznummer ist falsch!")
             Exit Sub

@@ -36,7 +36,7 @@ Public Module mdl_Hauptmodul
     ''' <summary>
     ''' WithEvents is required so BGW_USB_DoWork can attach through Handles.
     ''' </summary>
-    Public WithEvents BGW_USB As New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
+    Public WithEvents BGW_USB As New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
     Public Device_Read_Ready As Boolean
     Public ZuLetztVerwendeteDatei As String = ""
     Public SignaturErneutPruefen As Boolean = False
@@ -609,7 +609,9 @@ Public Module mdl_Hauptmodul
         ' PruefeDongle.
         Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE") 'Programmspracheinstellung Deutsch
 
-        ObsaLio_Datenverzeichnis = "C:\ObsaLio\" 'Default Wert für das Datenverzeichnis
+        ' Under Linux the path is relative to the working directory, and the separator must be the
+        ' system's, so that "& name" and Path.Combine lead to the same files.
+        ObsaLio_Datenverzeichnis = "C:\ObsaLio\".Replace("\"c, Path.DirectorySeparatorChar) 'Default Wert für das Datenverzeichnis
 
         My.Settings.ObsaLio_Datenverzeichnis = "c:\ObsaLio\"
 

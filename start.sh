@@ -1,0 +1,31 @@
+#!/bin/bash
+# Starts ObsaLio on Linux (Mono), as a desktop session would have it:
+#  - builds the program if it is not built yet,
+#  - starts CUPS where no cupsd runs and adds a CUPS-PDF queue "PDF" where no printer exists
+#    (printed receipts then land as PDF files in ~/PDF),
+#  - starts the EFSTA register stand-in on 127.0.0.1:5618 if nothing listens there,
+#  - runs the program from the data folder $OBSALIO_HOME (default ~/ObsaLio): the program's fixed
+#    data folder C:\ObsaLio\ is a relative path there.
+# Needs an X display (DISPLAY), e.g. a desktop session or Xvfb.
+set -e
+root=$(cd "$(dirname "$0")" && pwd)
+home=${OBSALIO_HOME:-$HOME/ObsaLio}
+exe=$root/src/bin/Debug/net48/ObsaLio.exe
+efr=$root/stubs/EfstaRegister/bin/Debug/net48/EfstaRegister.exe
+
+[ -f "$exe" ] && [ -f "$efr" ] || dotnet build "$root/ObsaLio.sln" -v q -nologo
+
+if ! pgrep -x cupsd >/dev/null; then cupsd; sleep 1; fi
+if ! lpstat -p 2>/dev/null | grep -q '^printer'; then
+    lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
+    lpadmin -d PDF
+fi
+
+mkdir -p "$home" "$HOME/Desktop"
+if ! (exec 3<>/dev/tcp/127.0.0.1/5618) 2>/dev/null; then
+    nohup mono "$efr" --port 5618 --data "$home/EFR" >"$home/EFR.log" 2>&1 &
+fi
+
+cd "$home"
+export LANG=de_DE.UTF-8
+exec mono "$exe" "$@"

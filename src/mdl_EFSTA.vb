@@ -64,6 +64,7 @@ Module mdl_EFSTA
                 resStream = resp.GetResponseStream
                 Dim reader As StreamReader = New StreamReader(resStream)
                 Dim file As String = reader.ReadToEnd()
+                resp.Close()
 
                 With frm_EFSTA_Ausgabefenster.RichTextBox1
                     .Text += vbNewLine & "RECEIVE: " & vbNewLine & file & vbNewLine
@@ -332,6 +333,7 @@ Module mdl_EFSTA
         ' written after a response.
         Dim request As WebRequest = WebRequest.Create("http://" & My.Settings.EFSTA_IP & ":5618/shutdown")
         request.Method = "POST"
+        request.ContentLength = 0
         Dim response As WebResponse = request.GetResponse()
         response.Close()
 

@@ -211,6 +211,7 @@ Namespace IDEALSoftware.VpeEnhanced
             End Try
             Dim it = NewItem(Kind.Picture, x, y, x2, y2)
             it.Image = img
+            it.Align = TextAlignment.Left
             If y2 = VFREE Then it.Y2 = y + (x2 - x) * img.Height / img.Width
             Add(it)
         End Sub
@@ -492,8 +493,8 @@ Namespace IDEALSoftware.VpeEnhanced
         End Function
 
         ' Writes the text of the document page by page to FileName (a plain text dump, no PDF).
-        ' Boxes that start at the same height are written on one line, left to right. The document
-        ' stays open.
+        ' Boxes that start at the same height are written on one line, ordered by where their
+        ' text sits (left edge, right edge or middle, after the alignment). The document stays open.
         Public Function WriteDoc(FileName As String) As Boolean
             If Not _open Then Return False
             Dim sb As New System.Text.StringBuilder
@@ -502,7 +503,7 @@ Namespace IDEALSoftware.VpeEnhanced
                 Dim rows = _pages(p).Where(Function(i) i.What <> Kind.Line).
                     GroupBy(Function(i) Math.Round(i.Y, 2)).OrderBy(Function(r) r.Key)
                 For Each row In rows
-                    sb.AppendLine(String.Join("  ", row.OrderBy(Function(i) i.X).Select(
+                    sb.AppendLine(String.Join("  ", row.OrderBy(Function(i) If(i.Align = TextAlignment.Left, i.X, If(i.Align = TextAlignment.Right, i.X2, (i.X + i.X2) / 2))).Select(
                         Function(i) If(i.What = Kind.Picture, "[picture]", i.Text))))
                 Next
             Next

@@ -120,9 +120,9 @@ Public Class frm_Aenderungsprotokoll
     End Sub
 
     Private Sub RadioButton_komplett_Click(sender As Object, e As EventArgs) Handles RadioButton_komplett.Click
-        ' This range matches the calendar MinDate and the years offered in ComboBox_Jahr.
+        ' This range runs from the calendar MinDate to the end of the current year.
         Starttag = DateTime.Parse("01.01.2014 00:00:00")
-        Endtag = DateTime.Parse("31.12.2024 23:59:59")
+        Endtag = DateTime.Parse("31.12." & Now.Year.ToString & " 23:59:59")
         Label_startdatum.Text = "von " & Starttag.ToString
         Label_enddatum.Text = "bis " & Endtag.ToString
         KombiniereSQLundCasteDieAbfrage()

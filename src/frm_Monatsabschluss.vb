@@ -315,6 +315,7 @@ Public Class frm_Monatsabschluss
         If My.Settings.ExportModus = 1 And My.Settings.ExportPfad <> "" Then
             ' The date is in the file name, so a second export on the same day and computer reuses
             ' the same name.
+            IO.Directory.CreateDirectory(IO.Path.Combine(My.Settings.ExportPfad, "BONiteasy_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")))
             ExportiereAusgewaehlteDatenCSVXML(IO.Path.Combine(My.Settings.ExportPfad, "BONiteasy_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")), "", "Umsaetze.mdb", "Protokoll.mdb")
             Process.Start(My.Settings.ExportPfad)
         End If
@@ -334,6 +335,7 @@ Public Class frm_Monatsabschluss
         SchreibeAenderungsProtokollEintrag(1, Global_MonatAbSumme, 0, 0, "Period. Abschluss PDF " + VonTagAbNummer.ToString + " - " + BisTagAbNummer.ToString, MonatabNr, 0)
         Call frm_Monatsabschluss_Load(sender, e)
         If My.Settings.ExportModus = 1 And My.Settings.ExportPfad <> "" Then
+            IO.Directory.CreateDirectory(IO.Path.Combine(My.Settings.ExportPfad, "FlexX_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")))
             ExportiereAusgewaehlteDatenCSVXML(IO.Path.Combine(My.Settings.ExportPfad, "FlexX_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")), "", "Umsaetze.mdb", "Protokoll.mdb")
             Process.Start(My.Settings.ExportPfad)
         End If

@@ -163,10 +163,10 @@ Public Class frm_belegsuche
     End Sub
 
     Private Sub RadioButton_komplett_Click(sender As Object, e As EventArgs) Handles RadioButton_komplett.Click
-        ' The complete range is 2014 to 2024, the same span as the year list; the calendar's
-        ' minimum date is also 2014.
+        ' The complete range is 2014 to the end of the current year; the calendar's minimum date
+        ' is also 2014.
         Starttag = DateTime.Parse("01.01.2014 00:00:00")
-        Endtag = DateTime.Parse("31.12.2024 23:59:59")
+        Endtag = DateTime.Parse("31.12." & Now.Year.ToString & " 23:59:59")
         StartZeit = " 00:00:00"
         EndZeit = " 23:59:59"
         KombiniereSQLundCasteDieAbfrageUmsaetze()
@@ -472,7 +472,7 @@ Public Class frm_belegsuche
         ' The closing filter runs through the own-query path, which still appends a date clause.
         ' Widening to the full range keeps that clause from cutting rows off the closing.
         Starttag = DateTime.Parse("01.01.2014 00:00:00")
-        Endtag = DateTime.Parse("31.12.2024 23:59:59")
+        Endtag = DateTime.Parse("31.12." & Now.Year.ToString & " 23:59:59")
         StartZeit = " 00:00:00"
         EndZeit = " 23:59:59"
         RadioButton_komplett.Checked = True

@@ -613,7 +613,7 @@ Public Module mdl_Hauptmodul
         ' system's, so that "& name" and Path.Combine lead to the same files.
         ObsaLio_Datenverzeichnis = "C:\ObsaLio\".Replace("\"c, Path.DirectorySeparatorChar) 'Default Wert für das Datenverzeichnis
 
-        My.Settings.ObsaLio_Datenverzeichnis = "c:\ObsaLio\"
+        My.Settings.ObsaLio_Datenverzeichnis = ObsaLio_Datenverzeichnis
 
         ' The data folder is fixed, and the trailing backslash is required because other paths
         ' here are built by plain concatenation, e.g. & "Temp".

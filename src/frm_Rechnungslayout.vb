@@ -157,7 +157,8 @@ Public Class frm_Rechnungslayout
     End Sub
 
     Private Sub frm_Rechnungslayout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        ' The printer buttons in Activated select template 1 or 2, so the list must be filled first.
+        BefuelleComboMitFormularen(ComboBox_Vorlage)
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click

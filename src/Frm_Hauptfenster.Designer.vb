@@ -521,6 +521,7 @@ Partial Class Frm_Hauptfenster
         Me.ListView_Artikel.HideSelection = False
         Me.ListView_Artikel.LargeImageList = Me.ImageList1
         Me.ListView_Artikel.Location = New System.Drawing.Point(14, 371)
+        Me.ListView_Artikel.MultiSelect = False
         Me.ListView_Artikel.Name = "ListView_Artikel"
         Me.ListView_Artikel.Size = New System.Drawing.Size(977, 182)
         Me.ListView_Artikel.TabIndex = 43

@@ -1,0 +1,120 @@
+Imports System.Globalization
+Imports System.IO.Compression
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Prepares the program's state as Sub Main does before the main window (data folder, tax rates,
+''' print forms, both databases, demo articles, history), in a fresh data folder per test, and
+''' answers the dialogs that the code opens: message boxes are recorded and answered with Antwort,
+''' other modal forms go to the handler registered for their type name, or are closed.
+''' </summary>
+Public Module Umgebung
+
+    Public ReadOnly Meldungen As New List(Of String)
+    Public Antwort As DialogResult
+    Public ReadOnly Bearbeiter As New Dictionary(Of String, Action(Of Form))
+    Private WithEvents Wache As System.Windows.Forms.Timer
+
+    Public ReadOnly Property Einstellungen As Global.ObsaLio.My.MySettings
+        Get
+            Return Global.ObsaLio.My.MySettings.Default
+        End Get
+    End Property
+
+    Friend ReadOnly Property Formulare As Global.ObsaLio.My.MyProject.MyForms
+        Get
+            Return Global.ObsaLio.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Sub Starte()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
+        Meldungen.Clear()
+        Bearbeiter.Clear()
+        Antwort = DialogResult.Yes
+        Einstellungen.Reset()
+        Einstellungen.Rechnungsdrucker = "PDF"
+        Einstellungen.Programmseriennummer = "11111-11111111-11"
+
+        Dim Ordner = Path.Combine(Path.GetTempPath(), "ObsaLioTest_" & Guid.NewGuid().ToString("N"))
+        For Each Unterordner In {"Produktbilder", "Temp", "PDF"}
+            Directory.CreateDirectory(Path.Combine(Ordner, Unterordner))
+        Next
+        ObsaLio_Datenverzeichnis = Ordner & Path.DirectorySeparatorChar
+        Einstellungen.ObsaLio_Datenverzeichnis = ObsaLio_Datenverzeichnis
+        DemoModus = True
+        ReDim TischArtikelListe(MaxArtikelAufTischEver)
+
+        Steuersatz(0) = 99 : Steuersatz(1) = 10 : Steuersatz(2) = 20 : Steuersatz(3) = 0 : Steuersatz(4) = 13
+        SteuerFlag(0) = "X" : SteuerFlag(1) = "B" : SteuerFlag(2) = "A" : SteuerFlag(3) = "D" : SteuerFlag(4) = "C"
+        LadeRTFTexteFuerRechnungen()
+        LadeDruckFormulare()
+
+        ErstelleDatenbank(Path.Combine(Ordner, "Protokoll.mdb"), DatenbankPasswort, AenderungsProtokoll, "Protokoll")
+        Dim Umsatz = Path.Combine(Ordner, "Umsaetze.mdb")
+        ErstelleDatenbank(Umsatz, DatenbankPasswort, Umsaetze, "Umsaetze")
+        ErstelleDatenbankTabelle(Umsatz, DatenbankPasswort, UmsaetzeRechnungen, "Umsaetze", "Rechnungen")
+        ErstelleDatenbankTabelle(Umsatz, DatenbankPasswort, UmsaetzeRechnungsnummer, "Umsaetze", "Rechnungsnummer")
+        ErstelleDatenbankTabelle(Umsatz, DatenbankPasswort, UmsaetzeTagesAbschluesse, "Umsaetze", "Tagesabschluesse")
+        ErstelleDatenbankTabelle(Umsatz, DatenbankPasswort, UmsaetzeMonatsAbschluesse, "Umsaetze", "Monatsabschluesse")
+        Sql("INSERT INTO Rechnungsnummer (Rechnungsnummer, AnzahlPersonen) values (0, 0);")
+
+        File.WriteAllBytes(Path.Combine(Ordner, "DemoSchuhe.zip"), Global.ObsaLio.My.Resources.DemoSchuhe)
+        ZipFile.ExtractToDirectory(Path.Combine(Ordner, "DemoSchuhe.zip"), Ordner)
+        LadeArtikel()
+        LadeHistory()
+
+        If Wache Is Nothing Then
+            Wache = New System.Windows.Forms.Timer With {.Interval = 50}
+            Wache.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs a statement or query on a database of the data folder through the program's OleDb
+    ''' (late bound: the test project also sees System.Data's OleDb types under the same names).
+    ''' </summary>
+    Public Function Sql(Befehl As String, Optional Datenbank As String = "Umsaetze.mdb") As Object
+        Dim Programm = GetType(mdl_Datenbank).Assembly
+        Dim Verbindung As Object = Activator.CreateInstance(Programm.GetType("System.Data.OleDb.OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & ObsaLio_Datenverzeichnis & Datenbank & "; Jet OLEDB:Database Password=" & DatenbankPasswort & ";")
+        Verbindung.Open()
+        Try
+            Return Activator.CreateInstance(Programm.GetType("System.Data.OleDb.OleDbCommand"), Befehl, Verbindung).ExecuteScalar()
+        Finally
+            Verbindung.Close()
+        End Try
+    End Function
+
+    ''' <summary>Lets the forms process their messages (and the dialog handler answer) for a while.</summary>
+    Public Sub Pause(Optional Millisekunden As Integer = 200)
+        Dim Ende = Date.Now.AddMilliseconds(Millisekunden)
+        Do While Date.Now < Ende
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Sub Wache_Tick(sender As Object, e As EventArgs) Handles Wache.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If Not f.Modal OrElse f.IsDisposed Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim Feld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Meldungen.Add(f.Text & ": " & CStr(Feld.GetValue(f)))
+                f.DialogResult = Antwort
+            ElseIf Bearbeiter.ContainsKey(f.GetType().Name) Then
+                Dim Aktion = Bearbeiter(f.GetType().Name)
+                Bearbeiter.Remove(f.GetType().Name)
+                Aktion(f)
+            ElseIf f.Visible Then
+                f.Close()
+            End If
+        Next
+    End Sub
+
+End Module

@@ -458,9 +458,10 @@ Public Class frm_tagesabschluss
         ' unchanged. The report is laid out for the state set here.
         CheckBox_Bondrucker.Checked = False
         Dim AktZAb As Long
-        ' The number is read before VerbucheTagesabschluss, because that call reloads
+        ' The number and period are read before VerbucheTagesabschluss, because that call reloads
         ' TagesabschlussTage and element 1 may then be the next period.
         AktZAb = TagesabschlussTage(1).Tagesabschlussnummer
+        Dim AktZeitraum As String = TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString
 
         ' The report is rendered again under the final title before output. The preview may show a
         ' different period or title.
@@ -478,7 +479,7 @@ Public Class frm_tagesabschluss
         ' booked.
         AkTagesabschlusssumme = VerbucheTagesabschluss()
 
-        SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss PDF " & TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString, AktZAb, 0)
+        SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss PDF " & AktZeitraum, AktZAb, 0)
 
     End Sub
 
@@ -488,6 +489,7 @@ Public Class frm_tagesabschluss
         Else
             Dim AktZAb As Long
             AktZAb = TagesabschlussTage(1).Tagesabschlussnummer
+            Dim AktZeitraum As String = TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString
             CheckBox_Bondrucker.Checked = True
             ' Renders for the receipt layout and writes the same numbered PDF as the other
             ' outputs. Another closing with this number overwrites it.
@@ -508,7 +510,7 @@ Public Class frm_tagesabschluss
 
             Dim AkTagesabschlusssumme As Double
             AkTagesabschlusssumme = VerbucheTagesabschluss()
-            SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss BON " & TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString, AktZAb, 0)
+            SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss BON " & AktZeitraum, AktZAb, 0)
 
         End If
     End Sub
@@ -519,6 +521,7 @@ Public Class frm_tagesabschluss
         Else
             Dim AktZAb As Long
             AktZAb = TagesabschlussTage(1).Tagesabschlussnummer
+            Dim AktZeitraum As String = TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString
             ' A4 output always uses the non-receipt layout, whatever the checkbox showed.
             CheckBox_Bondrucker.Checked = False
             TagesabschlussDruck(Report, Me.panel_vorschau, AktZAb, TagesabschlussTage(1).Startdatum, TagesabschlussTage(1).Enddatum, Me.CheckBox_Bondrucker.Checked, "Tagesabschluss", "Umsaetze.mdb", Me.ComboBox_A4.Text, "", 0)
@@ -530,7 +533,7 @@ Public Class frm_tagesabschluss
 
             Dim AkTagesabschlusssumme As Double
             AkTagesabschlusssumme = VerbucheTagesabschluss()
-            SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss A4 " & TagesabschlussTage(1).Startdatum.ToString & " - " & TagesabschlussTage(1).Enddatum.ToString, AktZAb, 0)
+            SchreibeAenderungsProtokollEintrag(1, AkTagesabschlusssumme, 0, 0, "Tagesabschluss A4 " & AktZeitraum, AktZAb, 0)
 
         End If
     End Sub

@@ -40,6 +40,8 @@ Namespace IDEALSoftware.VpeEnhanced
         Private Const Gap As Integer = 8
 
         Private _pages As New List(Of List(Of Item))
+        ' Height of each page: PageHeight applies to the current page and the pages after it.
+        Private ReadOnly _heights As New List(Of Double)
         Private _open As Boolean
         Private _height As Double
         Private _pageWidth As Double = 21
@@ -62,12 +64,13 @@ Namespace IDEALSoftware.VpeEnhanced
 
         Public Sub OpenDoc()
             Clear()
-            _pages.Add(New List(Of Item))
             _open = True
             _height = 0
             _pageFormat = PageFormat.A4
             _pageWidth = 21
             _pageHeight = 29.7
+            _pages.Add(New List(Of Item))
+            _heights.Add(_pageHeight)
             _devFormat = PageFormat.UserDefined
             _devWidth = 0
             _devHeight = 0
@@ -85,6 +88,7 @@ Namespace IDEALSoftware.VpeEnhanced
                 it.Image.Dispose()
             Next
             _pages.Clear()
+            _heights.Clear()
         End Sub
 
         Public ReadOnly Property IsOpen As Boolean
@@ -94,7 +98,9 @@ Namespace IDEALSoftware.VpeEnhanced
         End Property
 
         Public Sub PageBreak()
-            If _open Then _pages.Add(New List(Of Item))
+            If Not _open Then Return
+            _pages.Add(New List(Of Item))
+            _heights.Add(_pageHeight)
         End Sub
 
         ' Height in cm of the last box, line, picture or barcode put on the page.
@@ -112,7 +118,7 @@ Namespace IDEALSoftware.VpeEnhanced
                 _pageFormat = value
                 If value = PageFormat.A4 Then
                     _pageWidth = 21
-                    _pageHeight = 29.7
+                    PageHeight = 29.7
                 End If
                 Invalidate()
             End Set
@@ -134,6 +140,7 @@ Namespace IDEALSoftware.VpeEnhanced
             End Get
             Set(value As Double)
                 _pageHeight = value
+                If _heights.Count > 0 Then _heights(_heights.Count - 1) = value
                 Invalidate()
             End Set
         End Property
@@ -319,8 +326,8 @@ Namespace IDEALSoftware.VpeEnhanced
             If Not _open Then Return
             e.Graphics.PageUnit = GraphicsUnit.Pixel
             Dim s = PxPerCm()
-            Dim pw = _pageWidth * s, ph = _pageHeight * s
-            Dim total = CInt(_pages.Count * (ph + Gap) + Gap)
+            Dim pw = _pageWidth * s
+            Dim total = CInt(_heights.Sum() * s + _pages.Count * Gap + Gap)
             _scroll.Visible = total > ClientSize.Height
             _scroll.LargeChange = Math.Max(ClientSize.Height, 1)
             _scroll.SmallChange = 40
@@ -328,7 +335,8 @@ Namespace IDEALSoftware.VpeEnhanced
             Dim ox = Math.Max((ClientSize.Width - _scroll.Width - pw) / 2, Gap)
             Dim oy As Double = Gap - If(_scroll.Visible, _scroll.Value, 0)
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-            For Each page In _pages
+            For n = 0 To _pages.Count - 1
+                Dim page = _pages(n), ph = _heights(n) * s
                 e.Graphics.FillRectangle(Brushes.White, CSng(ox), CSng(oy), CSng(pw), CSng(ph))
                 e.Graphics.SetClip(New RectangleF(CSng(ox), CSng(oy), CSng(pw), CSng(ph)))
                 Render(e.Graphics, page, ox, oy, s)
@@ -461,7 +469,7 @@ Namespace IDEALSoftware.VpeEnhanced
                     End If
                     pd.DocumentName = If(Text <> "", Text, "VPE")
                     If _devWidth > 0 And _devHeight > 0 Then
-                        pd.DefaultPageSettings.PaperSize = New PaperSize("Custom", CInt(_devWidth / 2.54 * 100), CInt(Math.Min(_devHeight, _pageHeight) / 2.54 * 100))
+                        pd.DefaultPageSettings.PaperSize = New PaperSize("Custom", CInt(_devWidth / 2.54 * 100), CInt(Math.Min(_devHeight, _heights.Max()) / 2.54 * 100))
                     End If
                     pd.DefaultPageSettings.Margins = New Margins(0, 0, 0, 0)
                     Dim n As Integer
@@ -471,7 +479,7 @@ Namespace IDEALSoftware.VpeEnhanced
                             ' The page is drawn into a 200 dpi bitmap, which goes onto the paper in
                             ' points: Mono misplaces and misscales text drawn on a printer directly.
                             Const s As Double = 200 / 2.54, pt As Double = 72 / 2.54
-                            Using bmp As New Bitmap(CInt(_pageWidth * s) + 1, CInt(_pageHeight * s) + 1), g = Graphics.FromImage(bmp)
+                            Using bmp As New Bitmap(CInt(_pageWidth * s) + 1, CInt(_heights(n) * s) + 1), g = Graphics.FromImage(bmp)
                                 bmp.SetResolution(200, 200)
                                 g.Clear(Color.White)
                                 g.PageUnit = GraphicsUnit.Pixel

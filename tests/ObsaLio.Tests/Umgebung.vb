@@ -42,6 +42,7 @@ Public Module Umgebung
         Einstellungen.Rechnungsdrucker = "PDF"
         Einstellungen.Programmseriennummer = "11111-11111111-11"
 
+        If ObsaLio_Datenverzeichnis.Contains("ObsaLioTest_") AndAlso Directory.Exists(ObsaLio_Datenverzeichnis) Then Directory.Delete(ObsaLio_Datenverzeichnis, True)
         Dim Ordner = Path.Combine(Path.GetTempPath(), "ObsaLioTest_" & Guid.NewGuid().ToString("N"))
         For Each Unterordner In {"Produktbilder", "Temp", "PDF"}
             Directory.CreateDirectory(Path.Combine(Ordner, Unterordner))

@@ -172,9 +172,10 @@ Partial Public Class Frm_Hauptfenster
             BucheArtikel()
             AktuellerIndex = -1
         End If
-        ' Puts the bill total back. This must follow both bookings, and an exception before this
-        ' line leaves the line amount in place.
-        GLOBALPLUS_Gesamtbetrag = tempBetrag
+        ' Puts the bill total back, recounted from the list because a booking above changed it.
+        ' This must follow both bookings, and an exception before this line leaves the line amount
+        ' in place.
+        ZeigeListeMitBuchungen()
     End Sub
 
     Private Sub PositionBearbeitenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PositionBearbeitenToolStripMenuItem.Click

@@ -15,7 +15,7 @@ Module MDL_SmartCard
 
     Private Declare Ansi Function SCardEstablishContext Lib "winscard.dll" (Bereich As IntPtr, Reserviert1 As IntPtr, Reserviert2 As IntPtr, ByRef Kontext As IntPtr) As Integer
     Private Declare Ansi Function SCardReleaseContext Lib "winscard.dll" (Kontext As IntPtr) As Integer
-    Private Declare Ansi Function SCardListReaders Lib "winscard.dll" (Kontext As IntPtr, Gruppen As String, Leser As Byte(), ByRef Laenge As IntPtr) As Integer
+    Private Declare Ansi Function SCardListReaders Lib "winscard.dll" (Kontext As IntPtr, Gruppen As IntPtr, Leser As Byte(), ByRef Laenge As IntPtr) As Integer
     Private Declare Ansi Function SCardConnect Lib "winscard.dll" (Kontext As IntPtr, Leser As String, Modus As IntPtr, Protokolle As IntPtr, ByRef Karte As IntPtr, ByRef Protokoll As IntPtr) As Integer
     Private Declare Ansi Function SCardStatus Lib "winscard.dll" (Karte As IntPtr, Leser As Byte(), ByRef LeserLaenge As IntPtr, ByRef Zustand As IntPtr, ByRef Protokoll As IntPtr, Atr As Byte(), ByRef AtrLaenge As IntPtr) As Integer
     Private Declare Ansi Function SCardDisconnect Lib "winscard.dll" (Karte As IntPtr, Verhalten As IntPtr) As Integer
@@ -40,7 +40,7 @@ Module MDL_SmartCard
         Try
             Dim Puffer(1023) As Byte
             Dim Laenge As New IntPtr(Puffer.Length)
-            If SCardListReaders(Kontext, Nothing, Puffer, Laenge) <> 0 Then Return "kein Kartenleser gefunden"
+            If SCardListReaders(Kontext, IntPtr.Zero, Puffer, Laenge) <> 0 Then Return "kein Kartenleser gefunden"
             Dim Leser As String = Encoding.ASCII.GetString(Puffer).Split(Chr(0))(0)
             If Leser = "" Then Return "kein Kartenleser gefunden"
             Dim Karte, Protokoll As IntPtr

@@ -5,20 +5,21 @@
 #include <stdlib.h>
 #include <stdint.h>
 
-static char *utf16_to_char(const uint16_t *w, char *out, size_t n)
+/* Mono hands the printer name (a VB ByVal String) over as 8-bit text. */
+static char *file_name(const char *s, char *out, size_t n)
 {
     size_t i = 0;
-    for (; w && w[i] && i + 1 < n; i++) out[i] = (w[i] == '/' || w[i] > 127) ? '_' : (char)w[i];
+    for (; s && s[i] && i + 1 < n; i++) out[i] = s[i] == '/' ? '_' : s[i];
     out[i] = 0;
     return out;
 }
 
-int OpenPrinterW(const uint16_t *name, intptr_t *handle, int defaults)
+int OpenPrinterW(const char *name, intptr_t *handle, int defaults)
 {
     char printer[256], path[512];
     const char *tmp = getenv("TMPDIR");
     (void)defaults;
-    snprintf(path, sizeof path, "%s/%s.raw", tmp && *tmp ? tmp : "/tmp", utf16_to_char(name, printer, sizeof printer));
+    snprintf(path, sizeof path, "%s/%s.raw", tmp && *tmp ? tmp : "/tmp", file_name(name, printer, sizeof printer));
     *handle = (intptr_t)fopen(path, "ab");
     return *handle != 0;
 }

@@ -50,7 +50,9 @@ Public Module Umgebung
         ObsaLio_Datenverzeichnis = Ordner & Path.DirectorySeparatorChar
         Einstellungen.ObsaLio_Datenverzeichnis = ObsaLio_Datenverzeichnis
         DemoModus = True
+        AblaufDatum = Date.Parse("31.12.2030")
         ReDim TischArtikelListe(MaxArtikelAufTischEver)
+        ReDim ArtikelHistory(30)
 
         Steuersatz(0) = 99 : Steuersatz(1) = 10 : Steuersatz(2) = 20 : Steuersatz(3) = 0 : Steuersatz(4) = 13
         SteuerFlag(0) = "X" : SteuerFlag(1) = "B" : SteuerFlag(2) = "A" : SteuerFlag(3) = "D" : SteuerFlag(4) = "C"

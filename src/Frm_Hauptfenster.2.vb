@@ -15,8 +15,9 @@ Partial Public Class Frm_Hauptfenster
         ' > 230703 ---------------- (Zwischen Bestellliste und History hin und her wechseln)
         If Me.Cursor = Cursors.WaitCursor Then Exit Sub
         frm_backoffice.ShowDialog()
-        ' The booking list and article list are reloaded only after the modal dialog closes.
+        ' The booking list, tax rates and article list are reloaded only after the modal dialog closes.
         ZeigeListeMitBuchungen() ' Damit die Anzeige korrekt ist
+        mdl_AllgemeineFunktionen.BefuelleComboMitSteuersatz(ComboBox_Steuersatz)
         ZeigeHistory = False
         BefuelleArtikelListe()
         TextBox_Artikelbezeichnung.Focus()

@@ -475,6 +475,7 @@ Partial Public Class Frm_Hauptfenster
 
             ' Bildnamen als globale Variable zwischenspeichern
             GlobalBildDatei = BildPfad
+            GlobalerArtikelIndex = -1
 
             ' Artikelfenster öffnen
             FRM_Artikel.ShowDialog()
@@ -662,11 +663,10 @@ Partial Public Class Frm_Hauptfenster
         BefuelleArtikelListe()
         AktuellerIndex = Artikel_Index
 
-        ' The list position equals the slot number minus one only when no earlier slot is empty
-        ' and no search filter is hiding tiles. Moving slot 4 forward selects item 3, which is
-        ' list position 2.
-        ListView_Artikel.Items(Artikel_Index - 1).Selected = True
-        ListView_Artikel.Items(Artikel_Index - 1).EnsureVisible()
+        ' The tile is found by its slot number in Tag, since a search filter can hide other tiles.
+        Dim Kachel = ListView_Artikel.Items.Cast(Of ListViewItem)().First(Function(i) CInt(i.Tag) = Artikel_Index)
+        Kachel.Selected = True
+        Kachel.EnsureVisible()
 
     End Sub
 

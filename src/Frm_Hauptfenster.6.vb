@@ -55,8 +55,9 @@ Partial Public Class Frm_Hauptfenster
         SpeichereArtikel(False)
         BefuelleArtikelListe()
         AktuellerIndex = temp
-        ListView_Artikel.Items(temp - 1).Selected = True
-        ListView_Artikel.Items(temp - 1).EnsureVisible()
+        Dim Kachel = ListView_Artikel.Items.Cast(Of ListViewItem)().First(Function(i) CInt(i.Tag) = temp)
+        Kachel.Selected = True
+        Kachel.EnsureVisible()
     End Sub
 
     Private Sub ContextMenuStrip_History_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs)

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Runtime.ExceptionServices
 
 ''' <summary>Jobs of the back office (jobs.md J15-J19, J31).</summary>
 Public Class BerichteTests
@@ -29,52 +28,15 @@ Public Class BerichteTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Clicks an entry of the back office; the dialog it opens is worked by Ablauf from within its
-    ''' own message loop (so that the message boxes it raises get answered), then closed. Until then
-    ''' the handler stays registered, else the dialog would be closed unworked. frm_Monatsabschluss
-    ''' draws its first preview a second after it is activated, so it is given that time.
-    ''' </summary>
+    ''' <summary>Clicks an entry of the back office and works the dialog it opens (ImDialog).</summary>
     Private Shared Sub ImBackoffice(Eintrag As Func(Of frm_backoffice, Object), Formular As String, Ablauf As Action(Of Form))
         Dim Backoffice = Formulare.frm_backoffice
         Backoffice.Show()
-        Dim Fehler As Exception = Nothing, Bereit = Date.MaxValue, Gestartet = False
-        Dim Handler As Action(Of Form) = Nothing
-        Handler = Sub(f)
-                      Bearbeiter(Formular) = Handler
-                      If Bereit = Date.MaxValue Then Bereit = Date.Now.AddMilliseconds(If(Formular = "frm_Monatsabschluss", 1500, 0))
-                      If Gestartet OrElse Date.Now < Bereit Then Exit Sub
-                      Gestartet = True
-                      f.BeginInvoke(New MethodInvoker(Sub()
-                                                          Try
-                                                              Ablauf(f)
-                                                          Catch ex As Exception
-                                                              Fehler = ex
-                                                          End Try
-                                                          f.Close()
-                                                      End Sub))
-                  End Sub
-        Bearbeiter(Formular) = Handler
-        Eintrag(Backoffice).PerformClick()
-        Bearbeiter.Remove(Formular)
-        If Fehler IsNot Nothing Then ExceptionDispatchInfo.Capture(Fehler).Throw()
-    End Sub
-
-    ''' <summary>Answers the next InputBox with the given text.</summary>
-    Private Shared Sub Eingabe(Text As String)
-        Bearbeiter("Form") = Sub(f)
-                                 Dim Felder = f.Controls.Cast(Of Control)()
-                                 Felder.OfType(Of TextBox)().First().Text = Text
-                                 Felder.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
-                             End Sub
+        ImDialog(Sub() Eintrag(Backoffice).PerformClick(), Formular, Ablauf)
     End Sub
 
     Private Shared Function Pdf(Name As String) As String
         Return File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", Name))
-    End Function
-
-    Private Shared Function Protokoll(Bedingung As String) As String
-        Return CStr(Sql("SELECT Logeintrag FROM Protokoll WHERE " & Bedingung & " ORDER BY ID DESC", "Protokoll.mdb"))
     End Function
 
     ''' <summary>Does the day closing with PDF output as often as given.</summary>

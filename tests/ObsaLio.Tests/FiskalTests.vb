@@ -1,6 +1,5 @@
 Imports System.Net
 Imports System.Reflection
-Imports System.Runtime.ExceptionServices
 
 ''' <summary>
 ''' EFSTA fiscal register jobs (jobs.md J22, J23, 2 C) against the register stand-in on
@@ -33,49 +32,6 @@ Public Class FiskalTests
         End Using
     End Function
 
-    Private Shared Function Protokoll() As String
-        Return CStr(Sql("SELECT Logeintrag FROM Protokoll ORDER BY ID DESC", "Protokoll.mdb"))
-    End Function
-
-    ''' <summary>Answers the next InputBox with the given text.</summary>
-    Private Shared Sub Eingabe(Text As String)
-        Bearbeiter("Form") = Sub(f)
-                                 Dim Felder = f.Controls.Cast(Of Control)()
-                                 Felder.OfType(Of TextBox)().First().Text = Text
-                                 Felder.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
-                             End Sub
-    End Sub
-
-    ''' <summary>
-    ''' Runs Oeffnen, which shows the dialog Formular modally; Ablauf works the dialog from within
-    ''' its own message loop (so that the message boxes it raises get answered), then it is closed.
-    ''' frm_Monatsabschluss draws its first preview a second after it is activated, so it is given
-    ''' that time first.
-    ''' </summary>
-    Private Shared Sub ImDialog(Oeffnen As Action, Formular As String, Ablauf As Action(Of Form))
-        Dim Fehler As Exception = Nothing, Bereit = Date.MaxValue
-        Dim Handler As Action(Of Form) = Nothing
-        Handler = Sub(f)
-                      If Bereit = Date.MaxValue Then Bereit = Date.Now.AddMilliseconds(If(Formular = "frm_Monatsabschluss", 1500, 0))
-                      If Date.Now < Bereit Then
-                          Bearbeiter(Formular) = Handler
-                          Exit Sub
-                      End If
-                      f.BeginInvoke(New MethodInvoker(Sub()
-                                                          Try
-                                                              Ablauf(f)
-                                                          Catch ex As Exception
-                                                              Fehler = ex
-                                                          End Try
-                                                          f.Close()
-                                                      End Sub))
-                  End Sub
-        Bearbeiter(Formular) = Handler
-        Oeffnen()
-        Bearbeiter.Remove(Formular)
-        If Fehler IsNot Nothing Then ExceptionDispatchInfo.Capture(Fehler).Throw()
-    End Sub
-
     ''' <summary>Opens the EFSTA configuration from the back office with the access code.</summary>
     Private Shared Sub InDerFiskalkonfiguration(Ablauf As Action(Of frm_EFSTAKonfig))
         Formulare.frm_backoffice.Show()
@@ -103,13 +59,6 @@ Public Class FiskalTests
         Fenster.btn_buchen.PerformClick()
         Fenster.btn_barzahlung.PerformClick()
         Return Fenster
-    End Function
-
-    Private Shared Function Beleg(Fenster As Frm_Hauptfenster) As String
-        Dim Report = CType(GetType(Frm_Hauptfenster).GetField("Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Fenster), IDEALSoftware.VpeEnhanced.VpeControl)
-        Dim Datei = Path.Combine(ObsaLio_Datenverzeichnis, "beleg.txt")
-        Report.WriteDoc(Datei)
-        Return File.ReadAllText(Datei)
     End Function
 
     <Fact>

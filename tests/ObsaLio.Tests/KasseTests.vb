@@ -7,18 +7,6 @@ Public Class KasseTests
         Starte()
     End Sub
 
-    Private Shared Function Beleg(Formular As Form) As String
-        Dim Report = CType(Formular.GetType().GetField("Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Formular), IDEALSoftware.VpeEnhanced.VpeControl)
-        Dim Datei = Path.Combine(ObsaLio_Datenverzeichnis, "beleg.txt")
-        Report.WriteDoc(Datei)
-        Return File.ReadAllText(Datei)
-    End Function
-
-    ''' <summary>Calls a private event handler of the form, as the control's event would.</summary>
-    Private Shared Sub Rufe(Formular As Form, Handler As String, Optional e As EventArgs = Nothing)
-        Formular.GetType().GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Formular, {Formular, If(e, EventArgs.Empty)})
-    End Sub
-
     Private Shared Function Kassenfenster() As Frm_Hauptfenster
         Dim Fenster = Formulare.Frm_Hauptfenster
         Fenster.Show()
@@ -44,18 +32,9 @@ Public Class KasseTests
 
     <Fact>
     Public Sub Barzahlung_bucht_Rechnung_Umsaetze_Protokoll_und_druckt_Beleg()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
-        Fenster.TextBox_Artikelbezeichnung.Text = "Laufschuh Runner"
-        Fenster.TextBox_Preis.Text = "119"
-        Fenster.TextBox_Menge.Text = "2"
-        Fenster.ComboBox_Steuersatz.Text = "20"
-        Fenster.btn_buchen.PerformClick()
-        Fenster.TextBox_Artikelbezeichnung.Text = "Schuhcreme schwarz"
-        Fenster.TextBox_Preis.Text = "6,90"
-        Fenster.ComboBox_Steuersatz.Text = "10"
-        Fenster.btn_buchen.PerformClick()
+        Dim Fenster = Kassenfenster()
+        Buche(Fenster, "Laufschuh Runner", "119", "20", "2")
+        Buche(Fenster, "Schuhcreme schwarz", "6,90", "10")
 
         Fenster.btn_barzahlung.PerformClick()
 

@@ -21,10 +21,6 @@ Public Class LizenzGeraeteTests
         Return Fenster
     End Function
 
-    Private Shared Sub Rufe(Fenster As Form, Methode As String, ParamArray Argumente As Object())
-        Fenster.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Fenster, Argumente)
-    End Sub
-
     ''' <summary>
     ''' Runs the action with TMPDIR on the data folder, where the winspool stand-in appends the raw
     ''' printer jobs, and returns what was written there.
@@ -112,9 +108,9 @@ Public Class LizenzGeraeteTests
         Assert.Equal("Verbindung zum Lizenzserver wird hergestellt ...", Fenster.Label11.Text)
 
         ' The two ticks of the 10 s timer, without waiting for them.
-        Rufe(Fenster, "Timer1_Tick", Fenster.Timer1, EventArgs.Empty)
+        Rufe(Fenster, "Timer1_Tick")
         Assert.Equal("Der Verbindungsaufbau dauert etwas länger ...", Fenster.Label11.Text)
-        Rufe(Fenster, "Timer1_Tick", Fenster.Timer1, EventArgs.Empty)
+        Rufe(Fenster, "Timer1_Tick")
 
         Assert.Equal("Lizenzserver wurde nicht erreicht ...", Fenster.Label11.Text)
         Assert.False(Fenster.Visible)
@@ -202,7 +198,7 @@ Public Class LizenzGeraeteTests
                 Dim Dialog = CType(f, FRM_PROFunktionen)
                 Freigaben.Add(Dialog.CheckBox_KundenanzeigeAktiv.Enabled And Dialog.CheckBox_KassenLadeaktiv.Enabled)
                 Dialog.TextBox_Modulaktivierung.Text = "1234567"
-                Rufe(Dialog, "TextBox_Modulaktivierung_KeyUp", Dialog.TextBox_Modulaktivierung, New KeyEventArgs(Keys.D7))
+                Rufe(Dialog, "TextBox_Modulaktivierung_KeyUp", New KeyEventArgs(Keys.D7))
                 Freigaben.Add(Dialog.CheckBox_KundenanzeigeAktiv.Enabled Or Dialog.CheckBox_KassenLadeaktiv.Enabled)
                 Dialog.Button_Verlassen.PerformClick()
             End Sub

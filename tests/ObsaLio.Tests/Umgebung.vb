@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.IO.Compression
 Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -93,6 +94,63 @@ Public Module Umgebung
             Verbindung.Close()
         End Try
     End Function
+
+    ''' <summary>The last change-log entry that meets the condition.</summary>
+    Public Function Protokoll(Optional Bedingung As String = "ID > 0") As String
+        Return CStr(Sql("SELECT Logeintrag FROM Protokoll WHERE " & Bedingung & " ORDER BY ID DESC", "Protokoll.mdb"))
+    End Function
+
+    ''' <summary>Calls a private event handler of a form, as the control's event would.</summary>
+    Public Sub Rufe(Fenster As Form, Handler As String, Optional e As EventArgs = Nothing)
+        Fenster.GetType().GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Fenster, {Fenster, If(e, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>The text of the document that the form's report control holds (WriteDoc dump).</summary>
+    Public Function Beleg(Formular As Form) As String
+        Dim Report = CType(Formular.GetType().GetField("Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Formular), IDEALSoftware.VpeEnhanced.VpeControl)
+        Dim Datei = Path.Combine(ObsaLio_Datenverzeichnis, "beleg.txt")
+        Report.WriteDoc(Datei)
+        Return File.ReadAllText(Datei)
+    End Function
+
+    ''' <summary>Types into the next InputBox (a plain Form on Mono) and presses OK.</summary>
+    Public Sub Eingabe(Text As String)
+        Bearbeiter("Form") = Sub(f)
+                                 Dim Felder = f.Controls.Cast(Of Control)()
+                                 Felder.OfType(Of TextBox)().First().Text = Text
+                                 Felder.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                             End Sub
+    End Sub
+
+    ''' <summary>
+    ''' Runs Oeffnen, which shows the dialog Formular modally; Ablauf works the dialog from within
+    ''' its own message loop (so that the message boxes it raises get answered), then it is closed.
+    ''' Until then the handler stays registered, else the dialog would be closed unworked.
+    ''' frm_Monatsabschluss draws its first preview a second after it is activated, so it is given
+    ''' that time first.
+    ''' </summary>
+    Public Sub ImDialog(Oeffnen As Action, Formular As String, Ablauf As Action(Of Form))
+        Dim Fehler As Exception = Nothing, Bereit = Date.MaxValue, Gestartet = False
+        Dim Handler As Action(Of Form) = Nothing
+        Handler = Sub(f)
+                      Bearbeiter(Formular) = Handler
+                      If Bereit = Date.MaxValue Then Bereit = Date.Now.AddMilliseconds(If(Formular = "frm_Monatsabschluss", 1500, 0))
+                      If Gestartet OrElse Date.Now < Bereit Then Exit Sub
+                      Gestartet = True
+                      f.BeginInvoke(New MethodInvoker(Sub()
+                                                          Try
+                                                              Ablauf(f)
+                                                          Catch ex As Exception
+                                                              Fehler = ex
+                                                          End Try
+                                                          f.Close()
+                                                      End Sub))
+                  End Sub
+        Bearbeiter(Formular) = Handler
+        Oeffnen()
+        Bearbeiter.Remove(Formular)
+        If Fehler IsNot Nothing Then ExceptionDispatchInfo.Capture(Fehler).Throw()
+    End Sub
 
     ''' <summary>Lets the forms process their messages (and the dialog handler answer) for a while.</summary>
     Public Sub Pause(Optional Millisekunden As Integer = 200)

@@ -63,19 +63,6 @@ Public Class VerwaltungTests
                                 End Sub)
     End Sub
 
-    ''' <summary>Types into the next InputBox (a plain Form on Mono) and presses OK.</summary>
-    Private Shared Sub Eingabe(Text As String)
-        Bearbeiter("Form") = Sub(f)
-                                 f.Controls.OfType(Of TextBox)().First().Text = Text
-                                 f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                             End Sub
-    End Sub
-
-    ''' <summary>Calls a private event handler of a form, as the control's event would.</summary>
-    Private Shared Sub Ereignis(Fenster As Form, Handler As String, e As EventArgs)
-        Fenster.GetType().GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Fenster, {Fenster, e})
-    End Sub
-
     Private Shared Function Slot(Bezeichnung As String) As Integer
         Return Array.FindIndex(Artikel, Function(a) a.Artikelbezeichnung = Bezeichnung)
     End Function
@@ -84,7 +71,7 @@ Public Class VerwaltungTests
     Private Shared Sub Rechtsklick(Fenster As Frm_Hauptfenster, Tastenbeschriftung As String)
         Dim Kachel = Fenster.ListView_Artikel.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = Tastenbeschriftung)
         Kachel.Selected = True
-        Ereignis(Fenster, "ListView_Artikel_MouseClick", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        Rufe(Fenster, "ListView_Artikel_MouseClick", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
     End Sub
 
     <Fact>
@@ -144,7 +131,7 @@ Public Class VerwaltungTests
                                         Maske.btn_Speichern.PerformClick()
                                     End Sub
 
-        Ereignis(Fenster, "Control_DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Foto}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Rufe(Fenster, "Control_DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Foto}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
 
         Assert.Contains("Neues Produktfoto: Möchten Sie einen neuen Artikel mit diesem Produktfoto anlegen?", Meldungen)
         Assert.Equal(7, Slot("Hausschuh Filz"))
@@ -214,10 +201,10 @@ Public Class VerwaltungTests
                                                 Layout.btn_bondrucker.PerformClick()
                                                 Layout.RichTextBox_kopf.Text &= vbNewLine & "Tel. 01234 5678"
                                                 Layout.CheckBox_SteuerFlag.Checked = True
-                                                Ereignis(Layout, "AlleCheckBoxen_Click", EventArgs.Empty)
+                                                Rufe(Layout, "AlleCheckBoxen_Click")
                                                 Layout.TextBox_StattRechnung.Text = "Beleg"
                                                 Layout.Button5.PerformClick()
-                                                Ereignis(Layout, "RichTextBox_kopf_LostFocus", EventArgs.Empty)
+                                                Rufe(Layout, "RichTextBox_kopf_LostFocus")
                                                 Layout.btn_pdf.PerformClick()
                                                 Beleg = File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", "temp.pdf"))
                                                 Layout.btn_schließen.PerformClick()

@@ -64,6 +64,15 @@ Public Class DataGridPrintKlasse
         new_preview.Left = 0
         new_preview.Top = 0
         new_preview.UseAntiAlias = True
+        ' Mono's preview dialog (a ToolBar, button tag 0) does not print itself and leaves the
+        ' document on its preview controller: the print button prints here.
+        For Each Leiste In new_preview.Controls.OfType(Of ToolBar)()
+            AddHandler Leiste.ButtonClick, Sub(s, a)
+                                               If Not Equals(a.Button.Tag, 0) Then Exit Sub
+                                               m_PrintDoc.PrintController = New StandardPrintController
+                                               m_PrintDoc.Print()
+                                           End Sub
+        Next
 
         new_preview.ShowDialog()
         new_preview.Dispose()

@@ -18,6 +18,7 @@ Partial Public Class Frm_Hauptfenster
         ' The booking list, tax rates and article list are reloaded only after the modal dialog closes.
         ZeigeListeMitBuchungen() ' Damit die Anzeige korrekt ist
         mdl_AllgemeineFunktionen.BefuelleComboMitSteuersatz(ComboBox_Steuersatz)
+        frm_TorleviaEasyHauptfenster_Activated(sender, e) ' auch die Steuertasten (Mono meldet nach dem Dialog kein Activated)
         ZeigeHistory = False
         BefuelleArtikelListe()
         TextBox_Artikelbezeichnung.Focus()

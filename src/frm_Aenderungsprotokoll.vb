@@ -267,7 +267,7 @@ Public Class frm_Aenderungsprotokoll
             ' The form stays disabled and shows the wait cursor until the export returns; the file
             ' is then opened with its associated program.
             mdl_CSVExport.ExportDataGridContentToCSVFile(DataGridView_Protokoll, SaveFileDialog1.FileName)
-            Process.Start(SaveFileDialog1.FileName)
+            OeffneMitStandardprogramm(SaveFileDialog1.FileName)
             Me.Cursor = Cursors.Default
             Me.Enabled = True
         End If

@@ -184,7 +184,7 @@ Public Class frm_EFSTAKonfig
 
     Private Sub LinkLabel_EFSTADienst_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_EFSTADienst.LinkClicked
         ' Opens the link text with the default handler, which for an http URL is the browser.
-        System.Diagnostics.Process.Start(LinkLabel_EFSTADienst.Text)
+        OeffneMitStandardprogramm(LinkLabel_EFSTADienst.Text)
     End Sub
 
     ''' <summary>
@@ -444,7 +444,7 @@ Public Class frm_EFSTAKonfig
                 MsgBox("Admin-Modus aktiv!")
             End If
         Else
-            System.Diagnostics.Process.Start(LinkLabel_EFSTADienst.Text)
+            OeffneMitStandardprogramm(LinkLabel_EFSTADienst.Text)
         End If
     End Sub
 
@@ -463,7 +463,7 @@ Public Class frm_EFSTAKonfig
     Private Sub btn_eas_Click(sender As Object, e As EventArgs) Handles btn_eas.Click
         ' Opens the service key page for this register. The port is fixed at 5618, and the
         ' register number is passed as RN.
-        System.Diagnostics.Process.Start("http://" + My.Settings.EFSTA_IP + ":5618/control/encryptkey?RN=" + My.Settings.EFSTA_Kassennummer)
+        OeffneMitStandardprogramm("http://" + My.Settings.EFSTA_IP + ":5618/control/encryptkey?RN=" + My.Settings.EFSTA_Kassennummer)
     End Sub
 
     ''' <summary>

@@ -67,7 +67,7 @@ Public Class frm_Finanzexport
             mdl_Hauptmodul.ExporteNichtAnzeigen = False
 
             '============ open explorer ===========
-            System.Diagnostics.Process.Start(ExportPfad)
+            OeffneMitStandardprogramm(ExportPfad)
 
             Me.Cursor = Cursors.Default
             Me.Enabled = True
@@ -100,7 +100,7 @@ Public Class frm_Finanzexport
             mdl_CSVExport.ExportiereAusgewaehlteDatenCSVXML(ExportPfad, "", ComboBox_Datenbank.Text, ComboBox_Protokoll.Text)
 
             '============ open explorer ===========
-            System.Diagnostics.Process.Start(ExportPfad)
+            OeffneMitStandardprogramm(ExportPfad)
 
             Me.Cursor = Cursors.Default
             Me.Enabled = True

@@ -317,7 +317,7 @@ Public Class frm_Monatsabschluss
             ' the same name.
             IO.Directory.CreateDirectory(IO.Path.Combine(My.Settings.ExportPfad, "BONiteasy_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")))
             ExportiereAusgewaehlteDatenCSVXML(IO.Path.Combine(My.Settings.ExportPfad, "BONiteasy_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")), "", "Umsaetze.mdb", "Protokoll.mdb")
-            Process.Start(My.Settings.ExportPfad)
+            OeffneMitStandardprogramm(My.Settings.ExportPfad)
         End If
         ZeigeBericht(0)
     End Sub
@@ -337,7 +337,7 @@ Public Class frm_Monatsabschluss
         If My.Settings.ExportModus = 1 And My.Settings.ExportPfad <> "" Then
             IO.Directory.CreateDirectory(IO.Path.Combine(My.Settings.ExportPfad, "FlexX_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")))
             ExportiereAusgewaehlteDatenCSVXML(IO.Path.Combine(My.Settings.ExportPfad, "FlexX_Finanzexport_" + My.Computer.Name + "_" + Now.ToString("dd.MM.yyyy")), "", "Umsaetze.mdb", "Protokoll.mdb")
-            Process.Start(My.Settings.ExportPfad)
+            OeffneMitStandardprogramm(My.Settings.ExportPfad)
         End If
         ZeigeBericht(0)
     End Sub

@@ -5,7 +5,7 @@ Public Class frm_Sicherheitseinrichtungausgefallen
     End Sub
 
     Private Sub LinkLabel_EFSTADienst_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_EFSTADienst.LinkClicked
-        System.Diagnostics.Process.Start(LinkLabel_EFSTADienst.Text)
+        OeffneMitStandardprogramm(LinkLabel_EFSTADienst.Text)
     End Sub
 
     Private Sub frm_Sicherheitseinrichtungausgefallen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -52,6 +52,6 @@ Public Class frm_Sicherheitseinrichtungausgefallen
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        System.Diagnostics.Process.Start(LinkLabel_EFSTADienst.Text)
+        OeffneMitStandardprogramm(LinkLabel_EFSTADienst.Text)
     End Sub
 End Class

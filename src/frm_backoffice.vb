@@ -138,13 +138,15 @@ Public Class frm_backoffice
             Application.DoEvents()
 
 
-            ' Only a path with a drive letter, such as "D:\Backup", gets a free-space value via
-            ' DriveInfo("D"). Other paths leave FreierSpeicher at 0.
+            ' A path with a drive letter, such as "D:\Backup", gets the free space of DriveInfo("D");
+            ' a path without one (Linux) that of the mounted drive that holds it.
             If Strings.Mid(FolderBrowserDialog1.SelectedPath, 2, 1) = ":" Then
                 Dim mobjDrive As IO.DriveInfo
 
                 mobjDrive = New IO.DriveInfo(Strings.Mid(FolderBrowserDialog1.SelectedPath, 1, 1))
                 FreierSpeicher = mobjDrive.AvailableFreeSpace
+            Else
+                FreierSpeicher = IO.DriveInfo.GetDrives().Where(Function(d) IO.Path.GetFullPath(FolderBrowserDialog1.SelectedPath).StartsWith(d.Name)).OrderBy(Function(d) d.Name.Length).Last().AvailableFreeSpace
             End If
 
             'Temporären Ordner für die Datensicherungsdateien vorbereiten
@@ -197,7 +199,8 @@ Public Class frm_backoffice
                 ' folder or extension alone. "\Hand" also skips any file or folder whose name
                 ' starts with "Hand", and ".exe" matches anywhere in the name. If the data folder
                 ' itself lies below a "\Temp\" folder, every file is skipped.
-                If InStr(Dateipfad, "\Download\", CompareMethod.Text) = 0 And InStr(Dateipfad, "\Hand", CompareMethod.Text) = 0 And InStr(Dateipfad, "\PDF\", CompareMethod.Text) = 0 And InStr(Dateipfad, "\Mobile\", CompareMethod.Text) = 0 And InStr(Dateipfad, "\Temp\", CompareMethod.Text) = 0 _
+                Dim Vergleichspfad As String = Dateipfad.Replace(IO.Path.DirectorySeparatorChar, "\"c) ' die Ordner unten stehen mit \ (Linux trennt mit /)
+                If InStr(Vergleichspfad, "\Download\", CompareMethod.Text) = 0 And InStr(Vergleichspfad, "\Hand", CompareMethod.Text) = 0 And InStr(Vergleichspfad, "\PDF\", CompareMethod.Text) = 0 And InStr(Vergleichspfad, "\Mobile\", CompareMethod.Text) = 0 And InStr(Vergleichspfad, "\Temp\", CompareMethod.Text) = 0 _
                     And InStr(Dateipfad, ".exe", CompareMethod.Text) = 0 And InStr(Dateipfad, ".ico", CompareMethod.Text) = 0 And InStr(Dateipfad, ".tmp", CompareMethod.Text) = 0 And InStr(Dateipfad, ".dll", CompareMethod.Text) = 0 Then
                     Dateiname = System.IO.Path.GetFileName(CommonPfad)
                     ' Folder part of the relative path. "Daten\a.mdb" gives "Daten\"; a file at
@@ -500,11 +503,11 @@ Beginn:
     End Sub
 
     Private Sub OnlineHandbuchToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OnlineHandbuchToolStripMenuItem.Click
-        Process.Start("https://www.torlevia.example/handbuch.asp?handbuch=obsalio")
+        OeffneMitStandardprogramm("https://www.torlevia.example/handbuch.asp?handbuch=obsalio")
     End Sub
 
     Private Sub ProduktToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProduktToolStripMenuItem.Click
-        Process.Start("https://www.torlevia.example/obsalio.asp")
+        OeffneMitStandardprogramm("https://www.torlevia.example/obsalio.asp")
     End Sub
 
     Private Sub BonlayoutRechnungslayoutToolStripMenuItem_Click(sender As Object, e As EventArgs)

@@ -503,7 +503,7 @@ Public Class frm_belegsuche
             Me.Enabled = False
             ExportDataGridContentToCSVFile(DataGridView_Umsaetze, SaveFileDialog1.FileName)
             ' Opens the written file with the program registered for .csv.
-            System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
+            OeffneMitStandardprogramm(SaveFileDialog1.FileName)
             Me.Cursor = Cursors.Default
             Me.Enabled = True
         End If

@@ -792,21 +792,21 @@ Public Class frm_tagesabschluss
         IstInTagLaden = True
         IstInTagLaden = False
 
-        Me.RadioButton1.Select()
+        Me.RadioButton1.PerformClick()
     End Sub
 
     Private Sub btn_Abschluss_Click(sender As Object, e As EventArgs) Handles btn_Abschluss.Click
         IstInTagLaden = True
         IstInTagLaden = False
 
-        Me.RadioButton2.Select()
+        Me.RadioButton2.PerformClick()
     End Sub
 
     Private Sub btn_Nachdruck_Click(sender As Object, e As EventArgs) Handles btn_Nachdruck.Click
         IstInTagLaden = True
         IstInTagLaden = False
 
-        Me.RadioButton3.Select()
+        Me.RadioButton3.PerformClick()
     End Sub
 
     Private Sub ComboBox_MaxZeichenAmBericht_LostFocus(sender As Object, e As EventArgs) Handles ComboBox_MaxZeichenAmBericht.LostFocus

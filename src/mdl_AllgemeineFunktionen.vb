@@ -129,6 +129,7 @@ Public Module mdl_AllgemeineFunktionen
     ''' </summary>
     Public Sub BefuelleComboMitTagesabschluessen(Combo As ComboBox, Datenbank As String, NurOhneMonatsabschluss As Boolean, Flag4 As Boolean)
         Combo.Items.Clear()
+        Combo.Text = ""
         Dim Verb As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path.Combine(ObsaLio_Datenverzeichnis, Datenbank) & "; Jet OLEDB:Database Password=" & DatenbankPasswort & ";")
         Verb.Open()
         Dim Befehl As New OleDbCommand("SELECT TagabNr, StartDatum, EndDatum FROM Tagesabschluesse" & If(NurOhneMonatsabschluss, " WHERE MonatAbNr = 0", "") & " ORDER BY TagabNr", Verb)
@@ -209,6 +210,18 @@ Public Module mdl_AllgemeineFunktionen
             Process.Start(Datei)
         Catch
             Report.Preview()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Öffnet eine Webseite, einen Ordner oder eine Datei mit dem zugeordneten Programm. Wo das
+    ''' unter Unix scheitert (Mono), übernimmt xdg-open, ohne dass auf es gewartet wird.
+    ''' </summary>
+    Public Sub OeffneMitStandardprogramm(Ziel As String)
+        Try
+            Process.Start(Ziel)
+        Catch When Environment.OSVersion.Platform = PlatformID.Unix
+            Process.Start(New ProcessStartInfo("xdg-open", Chr(34) & Ziel & Chr(34)) With {.UseShellExecute = False})
         End Try
     End Sub
 

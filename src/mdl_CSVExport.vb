@@ -89,7 +89,7 @@ Module mdl_CSVExport
             ExportDataGridContentToCSVFile(frm_DatenGrid.DataGridView1, CSVDatei)
 
             ' Auto-Anzeige der Textdatei verhindern, wenn die Funktion als Teil des Email-Versands oder der Herstellung einer Sicherungskopie gerufen wurde.
-            If ExporteNichtAnzeigen = False Then Process.Start(CSVDatei)
+            If ExporteNichtAnzeigen = False Then OeffneMitStandardprogramm(CSVDatei)
         Catch
             ' This catches every failure in the block, including writing the XML and starting the
             ' viewer, and always reports it as a query error showing the SQL text.

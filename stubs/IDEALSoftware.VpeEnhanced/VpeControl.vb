@@ -1,13 +1,16 @@
 ' Stand-in for the VPE report engine (IDEALSoftware.VpeEnhanced.VpeControl).
 ' A document is a list of pages holding text boxes, lines, pictures and barcode boxes, placed in
 ' cm from the top left corner of the page. The control paints the pages as a preview, prints them
-' through System.Drawing.Printing and writes their text to a file.
+' through System.Drawing.Printing and writes them to a PDF file (through PDFsharp) or their text
+' to any other file.
 Imports System.Collections.Generic
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.IO
 Imports System.Linq
 Imports System.Windows.Forms
+Imports PdfSharp.Drawing
+Imports PdfSharp.Pdf
 
 Namespace IDEALSoftware.VpeEnhanced
 
@@ -311,11 +314,33 @@ Namespace IDEALSoftware.VpeEnhanced
             Return Math.Max(If(_scaleMode = ScaleMode.FullPage, Math.Min(w, h), w), 1)
         End Function
 
+        ' A control that sits in no window shows the document in a preview window of its own, as
+        ' the engine's own preview window does; the window is modal and the control leaves it on
+        ' closing.
         Public Sub Preview()
             _scroll.Value = 0
             Visible = True
             Invalidate()
+            If Parent IsNot Nothing Then Return
+            Using w As New PreviewWindow With {.Text = If(Text <> "", Text, "Vorschau")}
+                Dim d = Dock
+                Dock = DockStyle.Fill
+                w.Controls.Add(Me)
+                w.ShowDialog()
+                w.Controls.Remove(Me)
+                Dock = d
+            End Using
         End Sub
+
+        Private Class PreviewWindow
+            Inherits Form
+
+            Public Sub New()
+                Size = New Size(900, 1000)
+                StartPosition = FormStartPosition.CenterScreen
+                ShowInTaskbar = False
+            End Sub
+        End Class
 
         Public Sub PerformAutoScale()
             Invalidate()
@@ -476,16 +501,12 @@ Namespace IDEALSoftware.VpeEnhanced
                     AddHandler pd.BeginPrint, Sub() n = 0
                     AddHandler pd.PrintPage,
                         Sub(sender As Object, e As PrintPageEventArgs)
-                            ' The page is drawn into a 200 dpi bitmap, which goes onto the paper in
-                            ' points: Mono misplaces and misscales text drawn on a printer directly.
-                            Const s As Double = 200 / 2.54, pt As Double = 72 / 2.54
-                            Using bmp As New Bitmap(CInt(_pageWidth * s) + 1, CInt(_heights(n) * s) + 1), g = Graphics.FromImage(bmp)
-                                bmp.SetResolution(200, 200)
-                                g.Clear(Color.White)
-                                g.PageUnit = GraphicsUnit.Pixel
-                                Render(g, _pages(n), 0, 0, s)
+                            ' The page goes onto the paper as a bitmap, placed in points: Mono
+                            ' misplaces and misscales text drawn on a printer directly.
+                            Const pt As Double = 72 / 2.54
+                            Using bmp = PageBitmap(n)
                                 e.Graphics.PageUnit = GraphicsUnit.Point
-                                e.Graphics.DrawImage(bmp, CSng(_offX * pt), CSng(_offY * pt), CSng(bmp.Width / s * pt), CSng(bmp.Height / s * pt))
+                                e.Graphics.DrawImage(bmp, CSng(_offX * pt), CSng(_offY * pt), CSng(bmp.Width / BitmapPxPerCm * pt), CSng(bmp.Height / BitmapPxPerCm * pt))
                             End Using
                             n += 1
                             e.HasMorePages = n < _pages.Count
@@ -500,11 +521,28 @@ Namespace IDEALSoftware.VpeEnhanced
             End Try
         End Function
 
-        ' Writes the text of the document page by page to FileName (a plain text dump, no PDF).
-        ' Boxes that start at the same height are written on one line, ordered by where their
-        ' text sits (left edge, right edge or middle, after the alignment). The document stays open.
+        Private Const BitmapPxPerCm As Double = 200 / 2.54
+
+        ' Page n drawn into a 200 dpi bitmap.
+        Private Function PageBitmap(n As Integer) As Bitmap
+            Dim bmp As New Bitmap(CInt(_pageWidth * BitmapPxPerCm) + 1, CInt(_heights(n) * BitmapPxPerCm) + 1)
+            bmp.SetResolution(200, 200)
+            Using g = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.PageUnit = GraphicsUnit.Pixel
+                Render(g, _pages(n), 0, 0, BitmapPxPerCm)
+            End Using
+            Return bmp
+        End Function
+
+        ' Writes the document to FileName, which stays open: a name ending in .pdf gets a PDF whose
+        ' pages have the document's page sizes and show the pages as pictures; any other name gets
+        ' the text page by page (a plain text dump). Boxes that start at the same height are
+        ' written on one line, ordered by where their text sits (left edge, right edge or middle,
+        ' after the alignment).
         Public Function WriteDoc(FileName As String) As Boolean
             If Not _open Then Return False
+            If FileName.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) Then Return WritePdf(FileName)
             Dim sb As New System.Text.StringBuilder
             For p = 0 To _pages.Count - 1
                 sb.AppendLine("--- Page " & (p + 1) & " ---")
@@ -517,6 +555,29 @@ Namespace IDEALSoftware.VpeEnhanced
             Next
             Try
                 File.WriteAllText(FileName, sb.ToString())
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        Private Function WritePdf(FileName As String) As Boolean
+            Try
+                Using doc As New PdfDocument
+                    For n = 0 To _pages.Count - 1
+                        Dim page = doc.AddPage()
+                        page.Width = XUnit.FromCentimeter(_pageWidth)
+                        page.Height = XUnit.FromCentimeter(_heights(n))
+                        Using bmp = PageBitmap(n), png As New MemoryStream
+                            bmp.Save(png, Imaging.ImageFormat.Png)
+                            png.Position = 0
+                            Using g = XGraphics.FromPdfPage(page), img = XImage.FromStream(png)
+                                g.DrawImage(img, 0, 0, page.Width.Point, page.Height.Point)
+                            End Using
+                        End Using
+                    Next
+                    doc.Save(FileName)
+                End Using
                 Return True
             Catch ex As Exception
                 Return False

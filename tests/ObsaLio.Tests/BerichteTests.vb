@@ -35,8 +35,8 @@ Public Class BerichteTests
         ImDialog(Sub() Eintrag(Backoffice).PerformClick(), Formular, Ablauf)
     End Sub
 
-    Private Shared Function Pdf(Name As String) As String
-        Return File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", Name))
+    Private Shared Function IstPdf(Name As String) As Boolean
+        Return File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", Name)).StartsWith("%PDF-")
     End Function
 
     ''' <summary>Does the day closing with PDF output as often as given.</summary>
@@ -75,22 +75,23 @@ Public Class BerichteTests
     Public Sub Tagesabschluss_zeigt_X_Bericht_bucht_aeltesten_Tag_als_PDF_und_druckt_ihn_nach()
         Dim Tag1 = Today.AddDays(-2).AddHours(10)
         Verkaufe(Tag1, Tag1.AddHours(1), Today.AddHours(8))
-        Dim Zwischenbericht = "", Nachdruck = ""
+        Dim Zwischenbericht = "", Abschluss = "", Nachdruck = ""
 
         ImBackoffice(Function(b) b.btn_Tagesabschluss, "frm_tagesabschluss",
             Sub(f)
                 Dim Z = CType(f, frm_tagesabschluss)
-                Z.RadioButton1.PerformClick()
+                Z.btn_Zwischenbericht.PerformClick()
                 Z.btn_pdf.PerformClick()
-                Zwischenbericht = Pdf("temp.pdf")
-                Z.RadioButton2.PerformClick()
+                Zwischenbericht = Beleg(Z)
+                Z.btn_Abschluss.PerformClick()
                 Assert.Equal("3 noch nicht abgeschlossene Tage:", Z.LBL_Nachträglich.Text)
                 Z.btn_erstellen.PerformClick()
                 Z.btn_DruckPDF.PerformClick()
-                Z.RadioButton3.PerformClick()
+                Abschluss = Beleg(Z)
+                Z.btn_Nachdruck.PerformClick()
                 Z.ComboBox_Nachdruck.SelectedIndex = 0
                 Z.btn_pdf.PerformClick()
-                Nachdruck = Pdf("temp.pdf")
+                Nachdruck = Beleg(Z)
             End Sub)
 
         Assert.Contains("Tageszwischenbericht", Zwischenbericht)
@@ -98,7 +99,8 @@ Public Class BerichteTests
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Rechnungen WHERE TagabNr = 0")))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM Umsaetze WHERE TagabNr = 1")))
         Assert.Equal(30.0, CDbl(Sql("SELECT Summe FROM Tagesabschluesse WHERE TagabNr = 1 AND AnzahlRechnungen = 2")), 2)
-        Assert.Contains("Gesamtumsatz brutto:  30,00", Pdf("Tagesabschluss_1.pdf"))
+        Assert.Contains("Gesamtumsatz brutto:  30,00", Abschluss)
+        Assert.True(IstPdf("Tagesabschluss_1.pdf"))
         Assert.Equal("Tagesabschluss PDF " & Tag1.ToString & " - " & Today.AddDays(-1).ToString, Protokoll("Eintragart = 1"))
         Assert.Contains("Tagesabschluss Kopie", Nachdruck)
         Assert.Contains("Gesamtumsatz brutto:  30,00", Nachdruck)
@@ -180,18 +182,39 @@ Public Class BerichteTests
                 M.btn_DruckPDF.PerformClick()
                 M.ComboBox_Nachdruck.SelectedIndex = 0
                 M.btn_PDF.PerformClick()
-                Nachdruck = Pdf("temp.pdf")
+                Nachdruck = Beleg(M)
                 Wiederholbar = M.btn_erstellen.Enabled
             End Sub)
 
         Assert.Equal(30.0, CDbl(Sql("SELECT Summe FROM Monatsabschluesse WHERE MonatAbNr = 1 AND ErsteTagAbNr = 1 AND LetzteTagAbNr = 2")), 2)
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM Tagesabschluesse WHERE MonatAbNr = 1")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Tagesabschluesse WHERE MonatAbNr = 0")))
-        Assert.Contains("Periodischer Abschluss", Pdf("PeriodenAbschluss_1.pdf"))
-        Assert.Contains("Gesamtumsatz brutto:  30,00", Pdf("PeriodenAbschluss_1.pdf"))
+        Assert.True(IstPdf("PeriodenAbschluss_1.pdf"))
         Assert.Equal("Period. Abschluss PDF 1 - 2", Protokoll("Buchungsnummer = '1' AND Eintragart = 1 AND Logeintrag LIKE 'Period.%'"))
         Assert.Contains("Kopie", Nachdruck)
+        Assert.Contains("Gesamtumsatz brutto:  30,00", Nachdruck)
         Assert.False(Wiederholbar)
+    End Sub
+
+    <Fact>
+    Public Sub Periodenabschluss_des_letzten_offenen_Tages_laesst_keine_Tage_zur_Wahl()
+        Verkaufe(Today.AddDays(-1).AddHours(10))
+        Tagesabschluesse(1)
+        Dim Von = "-", Bis = "-"
+
+        ImBackoffice(Function(b) b.btn_Monatsabschluss, "frm_Monatsabschluss",
+            Sub(f)
+                Dim M = CType(f, frm_Monatsabschluss)
+                M.btn_erstellen.PerformClick()
+                M.btn_DruckPDF.PerformClick()
+                Von = M.ComboBox_vonTag.Text
+                Bis = M.ComboBox_bisTag.Text
+                M.btn_erstellen.PerformClick()
+            End Sub)
+
+        Assert.Equal("", Von)
+        Assert.Equal("", Bis)
+        Assert.Contains("Keine Daten verfügbar: Es sind keine Daten für einen periodischen Abschluss verfügbar!", Meldungen)
     End Sub
 
     <Fact>
@@ -230,7 +253,7 @@ Public Class BerichteTests
         Verkaufe(Today.AddYears(-1).AddHours(10), Today.AddHours(8), Today.AddHours(9))
         Sql("UPDATE Rechnungen SET TagabNr = 1 WHERE Rechnungsnummer = 1")
         Sql("UPDATE Rechnungen SET Zahlart = 'Kartenzahlung', SummeBar = 0, SummeUnbar = 30 WHERE Rechnungsnummer = 3")
-        Dim Zeilen As New List(Of Integer), Summen = ""
+        Dim Zeilen As New List(Of Integer), Summen = "", Bericht = "", Vorschau = False
 
         ImBackoffice(Function(b) b.btn_ErweiterteBelegsuche, "frm_belegsuche",
             Sub(f)
@@ -255,15 +278,43 @@ Public Class BerichteTests
                 B.btn_Summen.PerformClick()
                 Summen = B.RichTextBox1.Text
                 Eingabe("Umsatz gesamt")
+                Bearbeiter("PreviewWindow") = Sub(w)
+                                                  Vorschau = w.Controls.OfType(Of IDEALSoftware.VpeEnhanced.VpeControl)().Any()
+                                                  w.Close()
+                                              End Sub
                 B.btn_PDFBerichtErstellen.PerformClick()
+                Bericht = Beleg(B)
             End Sub)
 
         Assert.Equal({2, 1, 3, 1, 1, 2}, Zeilen.ToArray())
         Assert.Contains("Summe bar:             20,00", Summen)
         Assert.Contains("Summe unbar:           30,00", Summen)
-        Dim Bericht = Pdf("Belegsuche.pdf")
         Assert.Contains("Umsatz gesamt", Bericht)
         Assert.Contains("Gesamtumsatz brutto:  60,00", Bericht)
+        Assert.True(Vorschau)
+        Assert.True(IstPdf("Belegsuche.pdf"))
+    End Sub
+
+    <Fact>
+    Public Sub Belegsuche_exportiert_das_Raster_als_CSV_und_bleibt_bedienbar()
+        Verkaufe(Today.AddHours(8))
+        Dim Datei = Path.Combine(ObsaLio_Datenverzeichnis, "Belegsuche.csv"), Bedienbar = False
+
+        ImBackoffice(Function(b) b.btn_ErweiterteBelegsuche, "frm_belegsuche",
+            Sub(f)
+                Dim B = CType(f, frm_belegsuche)
+                ' Mono's file dialog takes a name only through its own field and button.
+                Bearbeiter("DialogForm") = Sub(d)
+                                               Dim Feld = Function(Name As String) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog(Of SaveFileDialog)(d))
+                                               Feld("fileNameComboBox").Text = Datei
+                                               Feld("openSaveButton").PerformClick()
+                                           End Sub
+                B.CSVExportAngezeigteDatenToolStripMenuItem.PerformClick()
+                Bedienbar = B.Enabled AndAlso Not B.IsDisposed
+            End Sub)
+
+        Assert.Contains("Barzahlung", File.ReadAllText(Datei))
+        Assert.True(Bedienbar)
     End Sub
 
     <Fact>

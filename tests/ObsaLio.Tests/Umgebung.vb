@@ -39,6 +39,7 @@ Public Module Umgebung
         Meldungen.Clear()
         Bearbeiter.Clear()
         Antwort = DialogResult.Yes
+        Environment.SetEnvironmentVariable("BROWSER", "true") ' xdg-open hands what the program opens to nothing
         Einstellungen.Reset()
         Einstellungen.Rechnungsdrucker = "PDF"
         Einstellungen.Programmseriennummer = "11111-11111111-11"
@@ -113,7 +114,12 @@ Public Module Umgebung
         Return File.ReadAllText(Datei)
     End Function
 
-    ''' <summary>Types into the next InputBox (a plain Form on Mono) and presses OK.</summary>
+    ''' <summary>The CommonDialog (file, folder, colour) that Mono shows in this form.</summary>
+    Public Function Dialog(Of T)(Fenster As Form) As T
+        Return CType(Fenster.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Fenster), T)
+    End Function
+
+    ''' <summary>Types into the next InputBox (a plain Form) and presses OK.</summary>
     Public Sub Eingabe(Text As String)
         Bearbeiter("Form") = Sub(f)
                                  Dim Felder = f.Controls.Cast(Of Control)()

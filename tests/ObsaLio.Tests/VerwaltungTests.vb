@@ -27,11 +27,6 @@ Public Class VerwaltungTests
         Uhr.Start()
     End Sub
 
-    ''' <summary>The CommonDialog (folder, colour) that Mono shows in this form.</summary>
-    Private Shared Function Dialog(Of T)(Fenster As Form) As T
-        Return CType(Fenster.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Fenster), T)
-    End Function
-
     ''' <summary>Picks a folder in the next folder dialog, as the user would, and confirms it.</summary>
     Private Shared Function OrdnerWahl(Ordner As String) As Action(Of Form)
         Directory.CreateDirectory(Ordner)
@@ -206,7 +201,7 @@ Public Class VerwaltungTests
                                                 Layout.Button5.PerformClick()
                                                 Rufe(Layout, "RichTextBox_kopf_LostFocus")
                                                 Layout.btn_pdf.PerformClick()
-                                                Beleg = File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", "temp.pdf"))
+                                                Beleg = Umgebung.Beleg(Layout)
                                                 Layout.btn_schließen.PerformClick()
                                             End Sub
         Backoffice.btn_Rechnungslayout.PerformClick()
@@ -234,12 +229,7 @@ Public Class VerwaltungTests
         Backoffice.Show()
         Pause()
         NachMeldungen("frm_Finanzexport", Sub(f)
-                                              Try
-                                                  Aktion(CType(f, frm_Finanzexport))
-                                              Catch ex As ComponentModel.Win32Exception
-                                                  ' Opening the export folder needs xdg-open.
-                                              End Try
-                                              ' Close, even though the failed folder opening left the form disabled.
+                                              Aktion(CType(f, frm_Finanzexport))
                                               f.DialogResult = DialogResult.Cancel
                                           End Sub)
         Backoffice.btn_Finanzexport.PerformClick()
@@ -308,6 +298,7 @@ Public Class VerwaltungTests
         Dim Backoffice = Formulare.frm_backoffice
         Backoffice.Show()
         Pause()
+        File.WriteAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", "temp.pdf"), "")
         Bearbeiter("DialogForm") = OrdnerWahl(Ziel)
         Backoffice.DatensicherungDurchführenToolStripMenuItem.PerformClick()
 
@@ -316,6 +307,9 @@ Public Class VerwaltungTests
         For Each Datei In {"Umsaetze.mdb", "Protokoll.mdb", "artikel.dat", "DruckFormulare.dat"}
             Assert.True(File.Exists(Path.Combine(Ziel, "Inhalt", Datei)), Datei)
         Next
+        Assert.False(Directory.Exists(Path.Combine(Ziel, "Inhalt", "PDF")))
+        Assert.False(Directory.Exists(Path.Combine(Ziel, "Inhalt", "Temp")))
+        Assert.DoesNotContain(Meldungen, Function(m) m.StartsWith("Wenig Speicher"))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Protokoll WHERE Logeintrag = 'Datensicherung " & Name & "'", "Protokoll.mdb")))
         Assert.Equal(Ziel, Einstellungen.DatensicherungsPfad)
         Assert.Equal(Date.Today, Einstellungen.LetzteDatensicherung.Date)

@@ -69,10 +69,9 @@ Partial Module mdl_vpe
             VPEReport.Device = Drucker
             RechnungsLeftOffset = My.Settings.RechnungsXOffset
             RechnungsTopOffset = 0
-            ' In VB And binds tighter than Or, so this reads: A4 printer or receipt printer with
-            ' payment type 1 (the one Abrechnung fills) labelled "Überweisung". Reprints always get
-            ' one copy.
-            If (My.Settings.RechnungsdruckerIstA4 And Zahlungsarten(1).BeschriftungAmBon = "Überweisung" Or Not My.Settings.RechnungsdruckerIstA4 And Zahlungsarten(1).BeschriftungAmBon = "Überweisung") And Not IstInNachdruck Then
+            ' A transfer (payment type 1, the one Abrechnung fills, labelled "Überweisung") gets two
+            ' copies on either printer. Reprints always get one copy.
+            If Zahlungsarten(1).BeschriftungAmBon = "Überweisung" And Not IstInNachdruck Then
                 VPEReport.DevCopies = 2
             Else
                 VPEReport.DevCopies = 1

@@ -13,14 +13,9 @@ Public Class BerichteTests
     ''' moves it with its sales rows to that time.
     ''' </summary>
     Private Shared Sub Verkaufe(ParamArray Zeiten() As Date)
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
         For i = 1 To Zeiten.Length
-            Fenster.TextBox_Artikelbezeichnung.Text = "Artikel " & i
-            Fenster.TextBox_Preis.Text = (10 * i).ToString
-            Fenster.ComboBox_Steuersatz.Text = "20"
-            Fenster.btn_buchen.PerformClick()
+            Buche(Fenster, "Artikel " & i, (10 * i).ToString, "20")
             Fenster.btn_barzahlung.PerformClick()
             For Each Tabelle In {"Rechnungen", "Umsaetze"}
                 Sql("UPDATE " & Tabelle & " SET Datum = #" & Zeiten(i - 1).ToString("yyyy-MM-dd HH:mm:ss") & "# WHERE Rechnungsnummer = " & i)

@@ -46,17 +46,9 @@ Public Class FiskalTests
 
     ''' <summary>Books two articles (20 % and 10 %) and pays them cash in the register window.</summary>
     Private Shared Function Barzahlung() As Frm_Hauptfenster
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
-        Fenster.TextBox_Artikelbezeichnung.Text = "Laufschuh Runner"
-        Fenster.TextBox_Preis.Text = "119"
-        Fenster.ComboBox_Steuersatz.Text = "20"
-        Fenster.btn_buchen.PerformClick()
-        Fenster.TextBox_Artikelbezeichnung.Text = "Schuhcreme schwarz"
-        Fenster.TextBox_Preis.Text = "6,90"
-        Fenster.ComboBox_Steuersatz.Text = "10"
-        Fenster.btn_buchen.PerformClick()
+        Dim Fenster = Kassenfenster()
+        Buche(Fenster, "Laufschuh Runner", "119", "20")
+        Buche(Fenster, "Schuhcreme schwarz", "6,90", "10")
         Fenster.btn_barzahlung.PerformClick()
         Return Fenster
     End Function

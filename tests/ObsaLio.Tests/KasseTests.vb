@@ -7,21 +7,6 @@ Public Class KasseTests
         Starte()
     End Sub
 
-    Private Shared Function Kassenfenster() As Frm_Hauptfenster
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
-        Return Fenster
-    End Function
-
-    Private Shared Sub Buche(Fenster As Frm_Hauptfenster, Name As String, Preis As String, Steuer As String, Optional Menge As String = "1")
-        Fenster.TextBox_Artikelbezeichnung.Text = Name
-        Fenster.TextBox_Preis.Text = Preis
-        Fenster.TextBox_Menge.Text = Menge
-        Fenster.ComboBox_Steuersatz.Text = Steuer
-        Fenster.btn_buchen.PerformClick()
-    End Sub
-
     Private Shared Function Zeilen(Fenster As Frm_Hauptfenster) As String()
         Return Fenster.ListView_Buchung.Items.Cast(Of ListViewItem)().Select(Function(z) z.SubItems(1).Text & "|" & z.SubItems(2).Text & "|" & z.SubItems(3).Text & "|" & z.SubItems(4).Text).ToArray()
     End Function

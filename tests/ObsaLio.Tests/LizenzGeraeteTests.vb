@@ -14,13 +14,6 @@ Public Class LizenzGeraeteTests
         Starte()
     End Sub
 
-    Private Shared Function Backoffice() As frm_backoffice
-        Dim Fenster = Formulare.frm_backoffice
-        Fenster.Show()
-        Pause()
-        Return Fenster
-    End Function
-
     ''' <summary>
     ''' Runs the action with TMPDIR on the data folder, where the winspool stand-in appends the raw
     ''' printer jobs, and returns what was written there.
@@ -66,7 +59,7 @@ Public Class LizenzGeraeteTests
 
     <Fact>
     Public Sub Gueltige_Seriennummer_aus_dem_Backoffice_ohne_Dongle_laeuft_als_Demo()
-        Dim Fenster = Backoffice()
+        Dim Fenster = Backofficefenster()
         Bearbeiter("frm_SeriennummerEingabe") =
             Sub(f)
                 Dim Dialog = CType(f, frm_SeriennummerEingabe)
@@ -87,7 +80,7 @@ Public Class LizenzGeraeteTests
     <Fact>
     Public Sub Lizenzverlaengerung_aus_dem_Menue_ohne_Dongle_meldet_fehlendes_Lizenzmodul()
         Einstellungen.Programmseriennummer = "12345-10000000-50"
-        Dim Fenster = Backoffice()
+        Dim Fenster = Backofficefenster()
 
         Fenster.LizenzverlängerungSofortAbholenToolStripMenuItem.PerformClick()
 
@@ -141,7 +134,7 @@ Public Class LizenzGeraeteTests
     Public Sub Fernwartung_legt_AnyDesk_auf_den_Desktop_und_meldet_Startfehler()
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", ObsaLio_Datenverzeichnis)
         Try
-            Backoffice().FernwartungToolStripMenuItem.PerformClick()
+            Backofficefenster().FernwartungToolStripMenuItem.PerformClick()
         Finally
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
         End Try
@@ -153,9 +146,7 @@ Public Class LizenzGeraeteTests
 
     <Fact>
     Public Sub Bildschirmtastatur_ohne_Programm_meldet_Startfehler()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
 
         Fenster.btn_tastatur.PerformClick()
 
@@ -168,7 +159,7 @@ Public Class LizenzGeraeteTests
         Device_Details = ""
         Device_Menge = Nothing
 
-        Backoffice().USBGeräteInformationToolStripMenuItem.PerformClick()
+        Backofficefenster().USBGeräteInformationToolStripMenuItem.PerformClick()
 
         Assert.Single(Meldungen)
         Assert.StartsWith("USB-Geräteinfo: ", Meldungen(0))
@@ -180,7 +171,7 @@ Public Class LizenzGeraeteTests
     Public Sub Smartcard_pruefen_meldet_Leser_und_Kartenstatus()
         SmartCardType = ""
 
-        Backoffice().SmartcardPrüfenToolStripMenuItem.PerformClick()
+        Backofficefenster().SmartcardPrüfenToolStripMenuItem.PerformClick()
 
         Assert.NotEqual("", SmartCardType)
         Assert.Equal({"Smartcard prüfen: Smartcard: " & SmartCardType}, Meldungen)
@@ -203,7 +194,7 @@ Public Class LizenzGeraeteTests
                 Dialog.Button_Verlassen.PerformClick()
             End Sub
 
-        Backoffice().Button_PROFunktionen.PerformClick()
+        Backofficefenster().Button_PROFunktionen.PerformClick()
 
         Assert.Equal({True, False}, Freigaben)
         Assert.Equal("1234567", Einstellungen.PROVersion)
@@ -227,7 +218,7 @@ Public Class LizenzGeraeteTests
                 Dialog.Button_KundenanzeigeTestenSpeichern.PerformClick()
                 Dialog.Button_Verlassen.PerformClick()
             End Sub
-        Dim Fenster = Backoffice()
+        Dim Fenster = Backofficefenster()
 
         Dim Lade = Kassenlade(Sub() Fenster.Button_PROFunktionen.PerformClick())
 
@@ -246,13 +237,8 @@ Public Class LizenzGeraeteTests
     <Fact>
     Public Sub Barzahlung_oeffnet_aktivierte_Kassenlade_ueber_Bondrucker()
         Einstellungen.KassenLadeAktiv = True
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
-        Fenster.TextBox_Artikelbezeichnung.Text = "Schuhcreme schwarz"
-        Fenster.TextBox_Preis.Text = "6,90"
-        Fenster.ComboBox_Steuersatz.Text = "20"
-        Fenster.btn_buchen.PerformClick()
+        Dim Fenster = Kassenfenster()
+        Buche(Fenster, "Schuhcreme schwarz", "6,90", "20")
 
         Dim Lade = Kassenlade(Sub() Fenster.btn_barzahlung.PerformClick())
 

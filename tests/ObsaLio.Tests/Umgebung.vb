@@ -81,6 +81,31 @@ Public Module Umgebung
         End If
     End Sub
 
+    ''' <summary>The register window, shown.</summary>
+    Public Function Kassenfenster() As Frm_Hauptfenster
+        Dim Fenster = Formulare.Frm_Hauptfenster
+        Fenster.Show()
+        Pause()
+        Return Fenster
+    End Function
+
+    ''' <summary>The back office, shown.</summary>
+    Public Function Backofficefenster() As frm_backoffice
+        Dim Fenster = Formulare.frm_backoffice
+        Fenster.Show()
+        Pause()
+        Return Fenster
+    End Function
+
+    ''' <summary>Books one line in the register window as the user types it.</summary>
+    Public Sub Buche(Fenster As Frm_Hauptfenster, Name As String, Preis As String, Steuer As String, Optional Menge As String = "1")
+        Fenster.TextBox_Artikelbezeichnung.Text = Name
+        Fenster.TextBox_Preis.Text = Preis
+        Fenster.TextBox_Menge.Text = Menge
+        Fenster.ComboBox_Steuersatz.Text = Steuer
+        Fenster.btn_buchen.PerformClick()
+    End Sub
+
     ''' <summary>
     ''' Runs a statement or query on a database of the data folder through the program's OleDb
     ''' (late bound: the test project also sees System.Data's OleDb types under the same names).

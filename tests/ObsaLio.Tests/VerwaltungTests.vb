@@ -71,9 +71,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Artikeltaste_neu_mit_Farbkachel_verschieben_und_loeschen_speichert_artikel_dat()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
         Bearbeiter("FRM_Artikel") = Sub(f)
                                         Dim Maske = CType(f, FRM_Artikel)
                                         Maske.TextBox_Tastenbeschriftung.Text = "Socken"
@@ -107,9 +105,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Bild_auf_das_Fenster_gezogen_legt_neuen_Artikel_an_auch_nach_abgebrochenem_Konfigurieren()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
         Rechtsklick(Fenster, "Hausschuh")
         Bearbeiter("FRM_Artikel") = Sub(f) CType(f, FRM_Artikel).Button_Abbrechen.PerformClick()
         Fenster.ArtikeltasteKonfigurierenToolStripMenuItem.PerformClick()
@@ -137,9 +133,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Kachel_verschieben_bei_aktiver_Suche_waehlt_die_verschobene_Kachel()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
         Fenster.TextBox_Suche.Text = "Haus"
         Fenster.BefuelleArtikelListe()
         Rechtsklick(Fenster, "Hausschuh")
@@ -156,9 +150,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Steuersaetze_werden_gespeichert_protokolliert_und_von_Steuertaste_und_Buchung_verwendet()
-        Dim Fenster = Formulare.Frm_Hauptfenster
-        Fenster.Show()
-        Pause()
+        Dim Fenster = Kassenfenster()
         Bearbeiter("frm_backoffice") = Sub(f)
                                            Innen("frm_Steuersatz", Sub(s)
                                                                        Dim Saetze = CType(s, frm_Steuersatz)
@@ -185,9 +177,7 @@ Public Class VerwaltungTests
     Public Sub Rechnungslayout_speichert_Texte_und_Schalter_und_zeigt_sie_im_Musterbeleg()
         ' The logo of the default forms, which Sub Main writes at every start.
         File.WriteAllBytes(Path.Combine(ObsaLio_Datenverzeichnis, "PLUSLogo.jpg"), Global.ObsaLio.My.Resources.drucklogo)
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         Dim Beleg = ""
         Bearbeiter("frm_Rechnungslayout") = Sub(f)
                                                 Dim Layout = CType(f, frm_Rechnungslayout)
@@ -225,9 +215,7 @@ Public Class VerwaltungTests
 
     ''' <summary>Opens the financial export from the Backoffice and lets Aktion work in it.</summary>
     Private Shared Sub Finanzexport(Aktion As Action(Of frm_Finanzexport))
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         NachMeldungen("frm_Finanzexport", Sub(f)
                                               Aktion(CType(f, frm_Finanzexport))
                                               f.DialogResult = DialogResult.Cancel
@@ -278,9 +266,7 @@ Public Class VerwaltungTests
     <Fact>
     Public Sub Umsatzdatenbank_als_Kopie_ohne_TagabNr_und_Rechnungsnummerntabelle()
         Sql("INSERT INTO Umsaetze (Rechnungsnummer, Bezeichnung, TagabNr) VALUES (1, 'Sneaker Classic', 3)")
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         Bearbeiter("DialogForm") = OrdnerWahl(Path.Combine(ObsaLio_Datenverzeichnis, "Kopie"))
         Backoffice.UmsatzdatenbankAlsAccessDatenbankdateiExportierenToolStripMenuItem.PerformClick()
 
@@ -295,9 +281,7 @@ Public Class VerwaltungTests
     <Fact>
     Public Sub Datensicherung_zippt_den_Datenordner_in_den_gewaehlten_Ordner_und_protokolliert()
         Dim Ziel = Path.Combine(Path.GetTempPath(), "ObsaLioSicherungTest_" & Guid.NewGuid().ToString("N"))
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         File.WriteAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", "temp.pdf"), "")
         Bearbeiter("DialogForm") = OrdnerWahl(Ziel)
         Backoffice.DatensicherungDurchführenToolStripMenuItem.PerformClick()
@@ -318,9 +302,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Reset_mit_falschem_Sicherheitscode_loescht_weder_Buchungen_noch_Artikel()
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         Eingabe("12457")
         Backoffice.BuchungenToolStripMenuItem.PerformClick()
         Eingabe("124587")
@@ -335,9 +317,7 @@ Public Class VerwaltungTests
 
     <Fact>
     Public Sub Demoartikel_werden_nur_in_den_leeren_Artikelstamm_eingespielt()
-        Dim Backoffice = Formulare.frm_backoffice
-        Backoffice.Show()
-        Pause()
+        Dim Backoffice = Backofficefenster()
         Artikel(1).Artikelbezeichnung = "Eigener Artikel"
         Backoffice.DemoartikelEinspielenSchuheToolStripMenuItem.PerformClick()
         Assert.Contains("Artikel überschreiben nicht möglich.: Demoartikel können nur bei völlig leerem Artikelstamm eingespielt werden!" & vbCrLf & vbCrLf & "Löschen Sie zuerst die aktuellen Artikel.", Meldungen)

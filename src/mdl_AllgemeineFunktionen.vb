@@ -207,7 +207,7 @@ Public Module mdl_AllgemeineFunktionen
     ''' </summary>
     Public Sub ZeigePDF(Datei As String, Report As IDEALSoftware.VpeEnhanced.VpeControl)
         Try
-            Process.Start(Datei)
+            OeffneMitStandardprogramm(Datei)
         Catch
             Report.Preview()
         End Try

@@ -248,7 +248,10 @@ Public Class BerichteTests
         Verkaufe(Today.AddYears(-1).AddHours(10), Today.AddHours(8), Today.AddHours(9))
         Sql("UPDATE Rechnungen SET TagabNr = 1 WHERE Rechnungsnummer = 1")
         Sql("UPDATE Rechnungen SET Zahlart = 'Kartenzahlung', SummeBar = 0, SummeUnbar = 30 WHERE Rechnungsnummer = 3")
-        Dim Zeilen As New List(Of Integer), Summen = "", Bericht = "", Vorschau = False
+        Dim Zeilen As New List(Of Integer), Summen = "", Bericht = ""
+        Dim Geoeffnet = Path.Combine(ObsaLio_Datenverzeichnis, "Geoeffnet")
+        Directory.CreateDirectory(Geoeffnet)
+        Environment.SetEnvironmentVariable("BROWSER", "cp -t " & Geoeffnet) ' xdg-open hands a PDF to BROWSER where no viewer is set
 
         ImBackoffice(Function(b) b.btn_ErweiterteBelegsuche, "frm_belegsuche",
             Sub(f)
@@ -273,10 +276,6 @@ Public Class BerichteTests
                 B.btn_Summen.PerformClick()
                 Summen = B.RichTextBox1.Text
                 Eingabe("Umsatz gesamt")
-                Bearbeiter("PreviewWindow") = Sub(w)
-                                                  Vorschau = w.Controls.OfType(Of IDEALSoftware.VpeEnhanced.VpeControl)().Any()
-                                                  w.Close()
-                                              End Sub
                 B.btn_PDFBerichtErstellen.PerformClick()
                 Bericht = Beleg(B)
             End Sub)
@@ -286,8 +285,12 @@ Public Class BerichteTests
         Assert.Contains("Summe unbar:           30,00", Summen)
         Assert.Contains("Umsatz gesamt", Bericht)
         Assert.Contains("Gesamtumsatz brutto:  60,00", Bericht)
-        Assert.True(Vorschau)
         Assert.True(IstPdf("Belegsuche.pdf"))
+        For i = 1 To 50
+            If File.Exists(Path.Combine(Geoeffnet, "Belegsuche.pdf")) Then Exit For
+            Pause()
+        Next
+        Assert.True(File.Exists(Path.Combine(Geoeffnet, "Belegsuche.pdf")))
     End Sub
 
     <Fact>

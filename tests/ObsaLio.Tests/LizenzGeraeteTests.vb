@@ -131,7 +131,7 @@ Public Class LizenzGeraeteTests
     End Sub
 
     <Fact>
-    Public Sub Fernwartung_legt_AnyDesk_auf_den_Desktop_und_meldet_Startfehler()
+    Public Sub Fernwartung_legt_AnyDesk_auf_den_Desktop_und_startet_es()
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", ObsaLio_Datenverzeichnis)
         Try
             Backofficefenster().FernwartungToolStripMenuItem.PerformClick()
@@ -139,19 +139,19 @@ Public Class LizenzGeraeteTests
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
         End Try
 
-        Assert.True(File.Exists(Path.Combine(ObsaLio_Datenverzeichnis, "AnyDesk Fernwartung.exe")))
-        Assert.Single(Meldungen)
-        Assert.StartsWith("Fernwartung: Die Fernwartung konnte nicht gestartet werden: ", Meldungen(0))
+        Assert.Equal(Global.ObsaLio.My.Resources.fernwartung1, File.ReadAllBytes(Path.Combine(ObsaLio_Datenverzeichnis, "AnyDesk Fernwartung.exe")))
+        Assert.Empty(Meldungen)
     End Sub
 
     <Fact>
-    Public Sub Bildschirmtastatur_ohne_Programm_meldet_Startfehler()
-        Dim Fenster = Kassenfenster()
+    Public Sub Bildschirmtastatur_startet_Tastatur_neben_dem_Programm()
+        ' Sub Main writes Tastatur.exe beside the program where it is missing.
+        Dim Tastatur = Path.Combine(Path.GetDirectoryName(GetType(mdl_Hauptmodul).Assembly.Location), "Tastatur.exe")
+        If Not File.Exists(Tastatur) Then File.WriteAllBytes(Tastatur, Global.ObsaLio.My.Resources.Tastatur)
 
-        Fenster.btn_tastatur.PerformClick()
+        Kassenfenster().btn_tastatur.PerformClick()
 
-        Assert.Single(Meldungen)
-        Assert.StartsWith("Bildschirmtastatur: Die Bildschirmtastatur konnte nicht gestartet werden: ", Meldungen(0))
+        Assert.Empty(Meldungen)
     End Sub
 
     <Fact>

@@ -250,6 +250,7 @@ Public Class BerichteTests
         Sql("UPDATE Rechnungen SET Zahlart = 'Kartenzahlung', SummeBar = 0, SummeUnbar = 30 WHERE Rechnungsnummer = 3")
         Dim Zeilen As New List(Of Integer), Summen = "", Bericht = ""
         Dim Geoeffnet = Path.Combine(ObsaLio_Datenverzeichnis, "Geoeffnet")
+        Dim Weitergegeben = Path.Combine(Geoeffnet, "Belegsuche.pdf")
         Directory.CreateDirectory(Geoeffnet)
         Environment.SetEnvironmentVariable("BROWSER", "cp -t " & Geoeffnet) ' xdg-open hands a PDF to BROWSER where no viewer is set
 
@@ -287,10 +288,10 @@ Public Class BerichteTests
         Assert.Contains("Gesamtumsatz brutto:  60,00", Bericht)
         Assert.True(IstPdf("Belegsuche.pdf"))
         For i = 1 To 50
-            If File.Exists(Path.Combine(Geoeffnet, "Belegsuche.pdf")) Then Exit For
+            If File.Exists(Weitergegeben) Then Exit For
             Pause()
         Next
-        Assert.True(File.Exists(Path.Combine(Geoeffnet, "Belegsuche.pdf")))
+        Assert.True(File.Exists(Weitergegeben))
     End Sub
 
     <Fact>

@@ -221,6 +221,7 @@ Public Module mdl_AllgemeineFunktionen
         Try
             Process.Start(Ziel)
         Catch When Environment.OSVersion.Platform = PlatformID.Unix
+            If File.Exists(Ziel) OrElse Directory.Exists(Ziel) Then Ziel = Path.GetFullPath(Ziel) ' xdg-open reads "C:/..." as a web address
             Process.Start(New ProcessStartInfo("xdg-open", Chr(34) & Ziel & Chr(34)) With {.UseShellExecute = False})
         End Try
     End Sub

@@ -249,10 +249,9 @@ Public Class BerichteTests
         Sql("UPDATE Rechnungen SET TagabNr = 1 WHERE Rechnungsnummer = 1")
         Sql("UPDATE Rechnungen SET Zahlart = 'Kartenzahlung', SummeBar = 0, SummeUnbar = 30 WHERE Rechnungsnummer = 3")
         Dim Zeilen As New List(Of Integer), Summen = "", Bericht = ""
-        Dim Geoeffnet = Path.Combine(ObsaLio_Datenverzeichnis, "Geoeffnet")
-        Dim Weitergegeben = Path.Combine(Geoeffnet, "Belegsuche.pdf")
-        Directory.CreateDirectory(Geoeffnet)
-        Environment.SetEnvironmentVariable("BROWSER", "cp -t " & Geoeffnet) ' xdg-open hands a PDF to BROWSER where no viewer is set
+        Dim Ordner = ObsaLio_Datenverzeichnis, Argument = Path.Combine(Ordner, "Argument"), Skript = Path.Combine(Ordner, "Betrachter.sh")
+        File.WriteAllText(Skript, "printf %s ""$1"" > " & Argument & ".neu && mv " & Argument & ".neu " & Argument)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & Skript) ' xdg-open hands a PDF to BROWSER where no viewer is set
 
         ImBackoffice(Function(b) b.btn_ErweiterteBelegsuche, "frm_belegsuche",
             Sub(f)
@@ -277,7 +276,12 @@ Public Class BerichteTests
                 B.btn_Summen.PerformClick()
                 Summen = B.RichTextBox1.Text
                 Eingabe("Umsatz gesamt")
+                Dim Arbeitsordner = Environment.CurrentDirectory ' the data folder relative, as the program's "C:/ObsaLio/"
+                Environment.CurrentDirectory = Path.GetDirectoryName(Ordner.TrimEnd(Path.DirectorySeparatorChar))
+                ObsaLio_Datenverzeichnis = Path.GetFileName(Ordner.TrimEnd(Path.DirectorySeparatorChar)) & Path.DirectorySeparatorChar
                 B.btn_PDFBerichtErstellen.PerformClick()
+                ObsaLio_Datenverzeichnis = Ordner
+                Environment.CurrentDirectory = Arbeitsordner
                 Bericht = Beleg(B)
             End Sub)
 
@@ -288,10 +292,10 @@ Public Class BerichteTests
         Assert.Contains("Gesamtumsatz brutto:  60,00", Bericht)
         Assert.True(IstPdf("Belegsuche.pdf"))
         For i = 1 To 50
-            If File.Exists(Weitergegeben) Then Exit For
+            If File.Exists(Argument) Then Exit For
             Pause()
         Next
-        Assert.True(File.Exists(Weitergegeben))
+        Assert.Equal(Path.Combine(Ordner, "PDF", "Belegsuche.pdf"), File.ReadAllText(Argument))
     End Sub
 
     <Fact>

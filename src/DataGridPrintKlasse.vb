@@ -38,6 +38,7 @@ Public Class DataGridPrintKlasse
             Exit Sub
         End Try
         AddHandler m_PrintDoc.EndPrint, AddressOf Me.EndPrint
+        m_intTotalWidth = 0
         'durchlaufe alle Spalten
         For i = 0 To m_DataGridView.ColumnCount - 1
             'Setze das Array der Spaltenbreiten
@@ -106,7 +107,7 @@ Public Class DataGridPrintKlasse
         For iRow = m_intRowsToPrint To iMaxRow + 1
             For iCol = 0 To iMaxCol
                 Dim Feldinhalt As String
-                Feldinhalt = m_DataGridView.Rows(iRow).Cells(iCol).Value.ToString
+                Feldinhalt = Convert.ToString(m_DataGridView.Rows(iRow).Cells(iCol).Value)
                 If Len(Feldinhalt) > 28 And Not DataGridAusdruckNichtAnpassen Then
                     ' Longer texts are padded with 20 spaces and cut to 35 characters. For
                     ' example, a 40-character text keeps its first 35 and a 30-character text
@@ -120,7 +121,7 @@ Public Class DataGridPrintKlasse
             Next iCol
             x = m_PrintDoc.DefaultPageSettings.Margins.Left
             y += 30
-            If y > (m_intPageHeight - m_PrintDoc.DefaultPageSettings.Margins.Bottom) Then
+            If y > (m_intPageHeight - m_PrintDoc.DefaultPageSettings.Margins.Bottom) And iRow < iMaxRow + 1 Then
                 e.HasMorePages = True
                 ' This is where the next PrintPage call resumes: the row after the one that
                 ' crossed the bottom margin.
@@ -146,7 +147,7 @@ Public Class DataGridPrintKlasse
             ' The 15 units of padding are added to both the header width and any wider cell text.
             intWidth = size.Width + 15
             For i = 0 To iMaxRow
-                size = g.MeasureString(m_DataGridView.Rows(i).Cells(col).Value.ToString, m_ftHeaderFont)
+                size = g.MeasureString(Convert.ToString(m_DataGridView.Rows(i).Cells(col).Value), m_ftHeaderFont)
                 If size.Width > intWidth Then intWidth = size.Width + 15
             Next
         End Using

@@ -23,7 +23,7 @@ Public Class FRM_Artikel
             If Not IsNumeric(ComboBox_Steuersatz.Text) Then
                 MessageBox.Show("Steuersatz ungültig!", "Steuersatz ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
-                If Not IsNumeric(TextBox_Menge.Text) Then
+                If Not IsNumeric(TextBox_Menge.Text) OrElse CDbl(TextBox_Menge.Text) <= 0 Then
                     MessageBox.Show("Menge ungültig. Muss höher als 0 sein!", "Menge ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     ' 1. Fall - Artikel neu anlegen.
@@ -35,16 +35,17 @@ Public Class FRM_Artikel
                             ' Both text boxes are non-empty here, so empty slots never match.
                             ' Option Compare Text makes this comparison case-insensitive, so
                             ' "Cola" and "COLA" count as duplicates.
-                            If Artikel(v).Artikelbezeichnung = TextBox_Artikelbezeichnung.Text Or Artikel(v).Tastenbeschriftung = TextBox_Tastenbeschriftung.Text Then
+                            If Artikel(v).Artikelbezeichnung = TextBox_Artikelbezeichnung.Text Or Artikel(v).Tastenbeschriftung = TextBox_Tastenbeschriftung.Text OrElse (TextBox_EAN.Text <> "" AndAlso Artikel(v).EAN = TextBox_EAN.Text) Then
                                 MessageBox.Show("Ein Artikel mit dieser Artikelbezeichnung oder Tastenbeschriftung oder EAN-Code existiert bereits!", "Artikel existiert bereits!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
                             End If
                         Next
                         ' Sprung zum ersten freien Speicherplatz.
+                        Dim gespeichert As Boolean = False
                         For v = 1 To MaxArtikelAnzahl
                             ' A slot counts as free when its Artikelbezeichnung is empty. If every
-                            ' slot is taken, nothing is stored, yet the form is still reset and
-                            ' closed below.
+                            ' slot is taken, nothing is stored and a warning is shown while the
+                            ' form stays open.
                             If Artikel(v).Artikelbezeichnung = "" Then
                                 Artikel(v).Artikelbezeichnung = TextBox_Artikelbezeichnung.Text
                                 Artikel(v).Tastenbeschriftung = TextBox_Tastenbeschriftung.Text
@@ -55,9 +56,14 @@ Public Class FRM_Artikel
                                 Artikel(v).Menge = CDbl(TextBox_Menge.Text)
                                 Artikel(v).Produktbild = NeuesProduktBildNurDateiName
                                 SpeichereArtikel(False)
+                                gespeichert = True
                                 Exit For
                             End If
                         Next
+                        If Not gespeichert Then
+                            MessageBox.Show("Kein freier Speicherplatz für weitere Artikel!", "Kein freier Speicherplatz!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            Exit Sub
+                        End If
                     Else
 
                         ' 2. Fall bestehenden Artikel abspeichern.
@@ -166,8 +172,12 @@ Public Class FRM_Artikel
         ' The gradient ends at twice the width, so the right edge only blends halfway to white.
         ' For a form 718 wide, the brush runs from 0 to 1434 and the edge sits at about the
         ' midpoint.
-        e.Graphics.FillRectangle(New System.Drawing.Drawing2D.LinearGradientBrush(New Point(locx, locy), New Point(locx + width * 2, locy), p.BackColor, Color.White), locx, locy, width, height)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(locx, locy, width, height))
+        Using brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(locx, locy), New Point(locx + width * 2, locy), p.BackColor, Color.White)
+            e.Graphics.FillRectangle(brush, locx, locy, width, height)
+        End Using
+        Using stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(stift, New Rectangle(locx, locy, width, height))
+        End Using
     End Sub
     ' Drag & Drop oper Bilder auf die Maske ziehen um diese zu Laden.
     Private Sub Control_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter

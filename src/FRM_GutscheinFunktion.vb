@@ -12,8 +12,12 @@ Public Class FRM_GutscheinFunktion
 
         ' The gradient ends at twice the width, so the right edge only gets halfway from BackColor
         ' to white.
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(px, py), New Point(px + (pw * 2), py), DirectCast(sender, Control).BackColor, Color.White), px, py, pw, ph)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1.0!), New Rectangle(px, py, pw, ph))
+        Using verlaufPinsel As New LinearGradientBrush(New Point(px, py), New Point(px + (pw * 2), py), DirectCast(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(verlaufPinsel, px, py, pw, ph)
+        End Using
+        Using rahmenStift As New Pen(Color.Gray, 1.0!)
+            e.Graphics.DrawRectangle(rahmenStift, New Rectangle(px, py, pw, ph))
+        End Using
     End Sub
 
     Private Sub FRM_GutscheinFunktion_Load(sender As Object, e As EventArgs) Handles MyBase.Load

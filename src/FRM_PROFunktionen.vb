@@ -94,6 +94,7 @@ Public Class FRM_PROFunktionen
         Button_KundenAnzeigeComportTest.Enabled = False
         ' Lets the wait cursor and the disabled button paint before the loop blocks.
         Application.DoEvents()
+        Dim GewaehlterPort As String = ComboBox_KundenAnzeigeCom.Text
 
         FuelleComboBoxMitComSchnittstellen(ComboBox_KundenAnzeigeCom)
 
@@ -103,7 +104,7 @@ Public Class FRM_PROFunktionen
         For Each PortName In SerialPorts
             Button_KundenAnzeigeComportTest.Text = " teste " + PortName + " ..."
             ' The settings are pointed at this port before output so the test text goes to it.
-            ' Because the combo box also takes the port, the last port tested stays selected.
+            ' The combo box shows the port under test; the chosen port is put back after the loop.
             My.Settings.KundenDisplayComPort = PortName
             ComboBox_KundenAnzeigeCom.Text = PortName
             My.Settings.KundenDisplayAktiv = True
@@ -111,9 +112,10 @@ Public Class FRM_PROFunktionen
 
             KundenAnzeigeZeile1Old = ""
             KundenAnzeigeAusgabe(ComboBox_hardware.Text + " an", PortName + " angeschlossen")
-            My.Settings.KundenDisplayComPort = ComboBox_KundenAnzeigeCom.Text
+            My.Settings.KundenDisplayComPort = GewaehlterPort
             My.Settings.KundenDisplayAktiv = CheckBox_KundenanzeigeAktiv.Checked
         Next
+        ComboBox_KundenAnzeigeCom.Text = GewaehlterPort
 
         Button_KundenAnzeigeComportTest.Text = " COM-Ports Test"
         Button_KundenAnzeigeComportTest.Enabled = True

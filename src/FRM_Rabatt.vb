@@ -32,11 +32,15 @@ Public Class FRM_Rabatt
 
         ' The gradient ends at twice the width, so the right edge only reaches about halfway to
         ' white; a 567 wide area fades toward 1134.
-        Dim Farbwechsler As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(PosX, PosY), New Point(PosX + Breite * 2, PosY), DirectCast(sender, Control).BackColor, Color.White)
+        Using Farbwechsler As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(PosX, PosY), New Point(PosX + Breite * 2, PosY), DirectCast(sender, Control).BackColor, Color.White)
 
-        e.Graphics.FillRectangle(Farbwechsler, PosX, PosY, Breite, Hoehe)
+            e.Graphics.FillRectangle(Farbwechsler, PosX, PosY, Breite, Hoehe)
 
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(PosX, PosY, Breite, Hoehe))
+        End Using
+
+        Using Rahmen As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(Rahmen, New Rectangle(PosX, PosY, Breite, Hoehe))
+        End Using
 
     End Sub
 

@@ -308,7 +308,13 @@ Partial Public Class Frm_Hauptfenster
                     Catch
                         MsgBox("135 - Datenbank beschäftigt. Bitte klicken Sie auf 'OK' um fortzufahren!", MsgBoxStyle.Information, "Datenbank beschäftigt")
                         Warte(2)
-                        RechnungsBefehl.ExecuteNonQuery()
+                        Try
+                            RechnungsBefehl.ExecuteNonQuery()
+                        Catch
+                            Rechnungsverbindung.Close()
+                            Rechnungsverbindung.Dispose()
+                            Throw
+                        End Try
                     End Try
 
                 End If
@@ -365,7 +371,13 @@ Partial Public Class Frm_Hauptfenster
         Catch
             MsgBox("149 - Datenbank beschäftigt. Bitte klicken Sie auf 'OK' um fortzufahren!", MsgBoxStyle.Information, "Datenbank beschäftigt")
             Warte(2)
-            RechnungsBefehl.ExecuteNonQuery()
+            Try
+                RechnungsBefehl.ExecuteNonQuery()
+            Catch
+                Rechnungsverbindung.Close()
+                Rechnungsverbindung.Dispose()
+                Throw
+            End Try
         End Try
 
         Rechnungsverbindung.Close()

@@ -108,7 +108,9 @@ Partial Public Class Frm_Hauptfenster
         ' Every dot becomes a comma after each key release, so the amount reaches IsNumeric and
         ' CDbl in BucheArtikel with a comma as decimal sign.
         If InStr(TextBox_Preis.Text, ".") Then
+            Dim pos As Integer = TextBox_Preis.SelectionStart
             TextBox_Preis.Text = Replace(TextBox_Preis.Text, ".", ",")
+            TextBox_Preis.SelectionStart = pos
         End If
     End Sub
 
@@ -118,7 +120,9 @@ Partial Public Class Frm_Hauptfenster
 
     Private Sub TextBox_Menge_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox_Menge.KeyUp
         If InStr(TextBox_Menge.Text, ".") Then
+            Dim pos As Integer = TextBox_Menge.SelectionStart
             TextBox_Menge.Text = Replace(TextBox_Menge.Text, ".", ",")
+            TextBox_Menge.SelectionStart = pos
         End If
     End Sub
 
@@ -218,11 +222,11 @@ Partial Public Class Frm_Hauptfenster
             Next
 
             'Check ob Array voll ist
-            If EmailAutoComplete(MaxAutoCompleteAnzahl - 1).Text <> "" Then
+            If Not gefunden AndAlso EmailAutoComplete(MaxAutoCompleteAnzahl - 1).Text <> "" Then
                 'Ja -> wir fahren den Array um einen Platz nach vorne
                 For x = 2 To MaxAutoCompleteAnzahl - 1
-                    ' This shift runs whether or not the entry was found, so on a full list the
-                    ' oldest entry in slot 1 is always dropped. With slots 1 to 4 holding A, B, C,
+                    ' This shift runs only for a new entry, so on a full list the
+                    ' oldest entry in slot 1 is dropped. With slots 1 to 4 holding A, B, C,
                     ' D, adding E gives B, C, D, E.
                     EmailAutoComplete(x - 1).Text = EmailAutoComplete(x).Text
                 Next
@@ -314,7 +318,7 @@ Partial Public Class Frm_Hauptfenster
             Next
 
             'Check ob Array voll ist
-            If EmailAutoCompleteKunden(MaxAutoCompleteAnzahl - 1).Text <> "" Then
+            If Not gefunden AndAlso EmailAutoCompleteKunden(MaxAutoCompleteAnzahl - 1).Text <> "" Then
                 'Ja -> wir fahren den Array um einen Platz nach vorne
                 For x = 2 To MaxAutoCompleteAnzahl - 1
                     EmailAutoCompleteKunden(x - 1).Text = EmailAutoCompleteKunden(x).Text
@@ -405,7 +409,9 @@ Partial Public Class Frm_Hauptfenster
         ' halfway from BackColor to white.
         Dim p2 As New Point(x + wdh * 2, y)
 
-        e.Graphics.FillRectangle(New System.Drawing.Drawing2D.LinearGradientBrush(p1, p2, DirectCast(sender, Control).BackColor, Color.White), x, y, wdh, hht)
+        Using brush As New System.Drawing.Drawing2D.LinearGradientBrush(p1, p2, DirectCast(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(brush, x, y, wdh, hht)
+        End Using
 
 
     End Sub
@@ -517,8 +523,7 @@ Partial Public Class Frm_Hauptfenster
         End If
 
         ' Menge = 0 marks a free slot, which is why a zero quantity is rejected above. When all 30
-        ' slots are taken, nothing is stored, yet the display, history and field reset below still
-        ' run.
+        ' slots are taken, an error is shown and nothing is booked.
         For i = 1 To 30     'Ersten freien Platz finden
             If TischArtikelListe(i).Menge = 0 Then
                 TischArtikelListe(i).Bezeichnung = TextBox_Artikelbezeichnung.Text
@@ -537,6 +542,11 @@ Partial Public Class Frm_Hauptfenster
                 Exit For
             End If
         Next
+
+        If i > 30 Then
+            MessageBox.Show("Alle 30 Plätze sind belegt!", "Nicht gebucht", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' Kundenanzeige
         KundenanzeigeZeile1 = TextBox_Artikelbezeichnung.Text

@@ -38,7 +38,10 @@ Public Class KasseTests
     Public Sub Artikel_mit_Steuertaste_buchen_und_Kachel_per_Doppelklick()
         Dim Fenster = Kassenfenster()
         Fenster.TextBox_Artikelbezeichnung.Text = "Testschuh Blau"
-        Fenster.TextBox_Preis.Text = "59,90"
+        Fenster.TextBox_Preis.Text = "59."
+        Fenster.TextBox_Preis.SelectionStart = 3
+        Rufe(Fenster, "TextBox_Preis_KeyUp", New KeyEventArgs(Keys.OemPeriod))
+        Fenster.TextBox_Preis.SelectedText = "90"
         Fenster.TextBox_Menge.Text = "3"
         Fenster.btn_steuer1.PerformClick()
         Fenster.btn_buchen.PerformClick()
@@ -70,6 +73,13 @@ Public Class KasseTests
                       "Nicht vollständig: Preis ist nicht numerisch!",
                       "Ungültiger Steuersatz: Der eingegebene Steuersatz stimmt nicht mit den für Ihr Land definierten Steuersätzen überein!"}, Meldungen)
         Assert.Equal("20", Fenster.ComboBox_Steuersatz.Text)
+
+        For i = 1 To 31
+            Buche(Fenster, "Socke " & i, "3", "20")
+        Next
+        Assert.Equal(30, Fenster.ListView_Buchung.Items.Count)
+        Assert.Equal("Nicht gebucht: Alle 30 Plätze sind belegt!", Meldungen.Last())
+        Assert.Equal("Socke 31", Fenster.TextBox_Artikelbezeichnung.Text)
     End Sub
 
     <Fact>

@@ -142,6 +142,7 @@ Partial Public Class Frm_Hauptfenster
         Dim tempBetrag As Double
 
         ' Precondition: lbl_auswahl holds the index of a booked line.
+        If lbl_auswahl.Text = "" Or lbl_auswahl.Text = "Auswahl" Then Exit Sub
         tempIndex = CInt(lbl_auswahl.Text)
         ' The bill total is swapped for the line amount so the dialog and the percentage work on
         ' this line only. Example: 4.50 x 2 = 9.00, and 20% gives 1.80.

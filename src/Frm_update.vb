@@ -19,11 +19,13 @@ Public Class frm_update
     Private Sub client_ProgressChanged(sender As Object, e As Net.DownloadProgressChangedEventArgs)
         Dim empfangen As Double = Double.Parse(e.BytesReceived.ToString())
         Dim gesamt As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        If gesamt <= 0 Then Exit Sub
         Dim prozentual As Double = empfangen / gesamt * 100
         ProgressBar1.Value = Integer.Parse(Math.Truncate(prozentual).ToString())
     End Sub
 
     Private Sub client_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
+        If e.Error IsNot Nothing OrElse e.Cancelled Then Exit Sub
         Dim documentspath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "_ObsaLioSetup.exe")
 
         Dim Starter As New System.Diagnostics.Process

@@ -112,7 +112,7 @@ Module MDL_APILizenzdaten
 
         json &= "'backup_date': '" & My.Settings.LetzteDatensicherung.ToString("dd.MM.yyyy") & "',"
         ' Slashes avoid backslashes, which would need escaping in JSON.
-        json &= "'backup_path': '" & My.Settings.DatensicherungsPfad.Replace("\", "/") & "',"
+        json &= "'backup_path': '" & My.Settings.DatensicherungsPfad.Replace("""", "").Replace("'", "").Replace("\", "/") & "',"
 
         json &= "'requesttype': 'push',"
         json &= "'license': '" & ObsaLio.Programmseriennummer.Seriennummer & "',"

@@ -32,7 +32,6 @@ Public Class frm_EFSTAKonfig
             Catch
                 MessageBox.Show("Ungültige IP-Adresse!", "Ungültige IP", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TextBox_EFSTA_IP.Text = "127.0.0.1"
-                Return
             End Try
         End If
         My.Settings.QRCodeSize = TrackBar1.Value
@@ -338,8 +337,8 @@ Public Class frm_EFSTAKonfig
             MessageBox.Show("Die technische Sicherheitseinrichtung ist bereits in Verwendung. Sie sollten keine Parameter mehr ändern!", "Finanztechnisch nicht erlaubt!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
-        ' With signed bookings present, focus is moved away from the register box.
-        If PruefeObBereitsEFSTABuchungenVorhandenSind() Then
+        ' With signed bookings present and admin mode off, focus is moved away from the register box.
+        If Not (kassenIDFreigabe1 = True And kassenIDFreigabe2 = True) AndAlso PruefeObBereitsEFSTABuchungenVorhandenSind() Then
             btn_statetest.Focus()
 
         End If
@@ -398,22 +397,24 @@ Public Class frm_EFSTAKonfig
     ''' </summary>
     Public Function GetNodeVersion() As String
         Try
-            Dim myProcess As New Process()
-            Dim myProcessStartInfo As New ProcessStartInfo("node.exe")
-            myProcessStartInfo.CreateNoWindow = True
-            myProcessStartInfo.Arguments = "-v"
-            myProcessStartInfo.RedirectStandardInput = True
-            myProcessStartInfo.RedirectStandardOutput = True
-            myProcessStartInfo.RedirectStandardError = True
-            myProcessStartInfo.UseShellExecute = False
-            myProcess.StartInfo = myProcessStartInfo
+            Using myProcess As New Process()
+                Dim myProcessStartInfo As New ProcessStartInfo("node.exe")
+                myProcessStartInfo.CreateNoWindow = True
+                myProcessStartInfo.Arguments = "-v"
+                myProcessStartInfo.RedirectStandardInput = True
+                myProcessStartInfo.RedirectStandardOutput = True
+                myProcessStartInfo.RedirectStandardError = True
+                myProcessStartInfo.UseShellExecute = False
+                myProcess.StartInfo = myProcessStartInfo
 
-            myProcess.Start()
+                myProcess.Start()
 
-            Dim myStreamReader As System.IO.StreamReader = myProcess.StandardOutput
-            Dim myString As String = myStreamReader.ReadLine()
+                Dim myStreamReader As System.IO.StreamReader = myProcess.StandardOutput
+                Dim myString As String = myStreamReader.ReadLine()
+                myProcess.WaitForExit()
 
-            Return myString
+                Return myString
+            End Using
         Catch
             Return "Fehler" 'wird verwendet um zu erkennen, dass zuvor ein Fehler war
         End Try
@@ -524,24 +525,27 @@ Public Class frm_EFSTAKonfig
 
         Dim endpunkt As New Point(koordx_start + zielbereich_breite * 2,
                                   koordy_start)
-        Dim verlaufspinsel As New System.Drawing.Drawing2D.LinearGradientBrush(
+        Using verlaufspinsel As New System.Drawing.Drawing2D.LinearGradientBrush(
                                     New Point(koordx_start,
                                               koordy_start),
                                     endpunkt,
                                     DirectCast(sender, Control).BackColor,
                                     Color.White)
 
-        e.Graphics.FillRectangle(verlaufspinsel,
-                                 koordx_start,
-                                 koordy_start,
-                                 zielbereich_breite,
-                                 zielbereich_hoehe)
+            e.Graphics.FillRectangle(verlaufspinsel,
+                                     koordx_start,
+                                     koordy_start,
+                                     zielbereich_breite,
+                                     zielbereich_hoehe)
+        End Using
 
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1.0F),
-                                 New Rectangle(koordx_start,
-                                               koordy_start,
-                                               zielbereich_breite,
-                                               zielbereich_hoehe))
+        Using rahmenstift As New Pen(Color.Gray, 1.0F)
+            e.Graphics.DrawRectangle(rahmenstift,
+                                     New Rectangle(koordx_start,
+                                                   koordy_start,
+                                                   zielbereich_breite,
+                                                   zielbereich_hoehe))
+        End Using
 
     End Sub
 

@@ -79,7 +79,7 @@ Public Class FiskalTests
                                  End Sub)
 
         Assert.Contains("Ungültige IP: Ungültige IP-Adresse!", Meldungen)
-        Assert.Contains("Test-Ergebnis: EFSTA nicht gefunden!", Meldungen)
+        Assert.DoesNotContain("Test-Ergebnis: EFSTA nicht gefunden!", Meldungen)
         Assert.Equal("127.0.0.1", Vorgabe)
         Assert.Contains(Meldungen, Function(m) m.StartsWith("EFR Register Test-Ergebnis: Die Technische Sicherheitseinrichtung EFSTA ist erreichbar!") AndAlso m.Contains("<State>"))
         Assert.Matches("^Register [0-9A-F]{8}$", Register)

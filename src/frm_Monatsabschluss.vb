@@ -115,6 +115,7 @@ Public Class frm_Monatsabschluss
                 If VonTagAbNummer > BisTagAbNummer Then Exit Sub
                 MonatsabschlussDruck(Report, Panel_vorschau, VonTagAbNummer, BisTagAbNummer, Modus, MonatAbNummer, CheckBox_Bondrucker.Checked, ComboBox_drucker.Text, "Umsaetze.mdb")
                 LetzterModus = 0
+                btn_erstellen.Enabled = True
             Case 1 ' ### Modus 1: Zeigt die Auswahl des Ausgabedruckers für den Abschluss
                 If ComboBox_vonTag.Text.Length < 3 Or ComboBox_bisTag.Text.Length < 3 Then Exit Sub
                 Dim EndePosition As Integer = InStr(ComboBox_vonTag.Text, "|") - 2
@@ -224,14 +225,14 @@ Public Class frm_Monatsabschluss
             Report.PrintDoc(False)
             If btn_erstellen.Enabled = True Then MessageBox.Show("Bitte beachten Sie, dass dies noch" + vbCrLf + vbCrLf + "### KEIN PERIODISCHER ABSCHLUSS ###" + vbCrLf + vbCrLf + "ist, sondern nur eine Vorinformation. Um den Periodenabschluss zu starten klicken Sie nach Auswahl der Tage (oben) auf die große rote Taste (links).", "Dies ist noch kein Periodenabschluss", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' After a reprint the dialog closes once it has printed.
-            If ComboBox_Nachdruck.Text <> "" Then Me.Close()
+            If LetzterModus = 2 Then Me.Close()
         End If
     End Sub
 
     ''' <summary>
     ''' Books the closing in two steps. First the day closings von..bis are tagged with MonatAbNr,
-    ''' then one summary row is inserted. The steps do not share a transaction, so if the INSERT
-    ''' fails the days stay tagged.
+    ''' then one summary row is inserted. Both steps share one transaction, so if the INSERT
+    ''' fails the tagging is rolled back.
     ''' </summary>
     Public Sub VerbucheMonatsabschluss(von As Long, bis As Long, MonatAbNr As Long)
 
@@ -250,28 +251,37 @@ Public Class frm_Monatsabschluss
         dbcommand.Parameters.Add("@von", OleDb.OleDbType.Integer).Value = von
         dbcommand.Parameters.Add("@bis", OleDb.OleDbType.Integer).Value = bis
         dbcommand.Connection.Open()
-        Dim RowsAffected As Integer = dbcommand.ExecuteScalar()
-        dbcommand.Connection.Close()
-        dbcommand.Dispose()
-        conn.Open()
-        ' Operator number and name are fixed literals. The date and sums are passed as text and
-        ' left to Jet to convert.
-        SqlString = "INSERT INTO Monatsabschluesse (DatumDurchfuehrung, ErsteTagAbNr, LetzteTagAbNr, BedienerNummer, BedienerName, Summe, Barsumme, Unbarsumme, MonatAbNr) values (?,?,?,'0','#',?,?,?,?);"
-        cmd = New OleDb.OleDbCommand(SqlString, conn)
-        cmd.Parameters.AddWithValue("@Datum", Now.ToString)
-        cmd.Parameters.AddWithValue("@von", von.ToString)
-        cmd.Parameters.AddWithValue("@bis", bis.ToString)
-        cmd.Parameters.AddWithValue("@Summe", Global_MonatAbSumme.ToString)
-        cmd.Parameters.AddWithValue("@Barsumme", Global_MonatAbBarSumme.ToString)
-        cmd.Parameters.AddWithValue("@Unbarsumme", Global_MonatAbUnBarSumme.ToString)
-        cmd.Parameters.AddWithValue("@MonatAbNr", MonatAbNr.ToString)
-        cmd.ExecuteNonQuery()
+        Dim Transaktion As OleDb.OleDbTransaction = conn.BeginTransaction()
+        Try
+            dbcommand.Transaction = Transaktion
+            Dim RowsAffected As Integer = dbcommand.ExecuteScalar()
+            dbcommand.Dispose()
+            ' Operator number and name are fixed literals. The date and sums are passed as text and
+            ' left to Jet to convert.
+            SqlString = "INSERT INTO Monatsabschluesse (DatumDurchfuehrung, ErsteTagAbNr, LetzteTagAbNr, BedienerNummer, BedienerName, Summe, Barsumme, Unbarsumme, MonatAbNr) values (?,?,?,'0','#',?,?,?,?);"
+            cmd = New OleDb.OleDbCommand(SqlString, conn)
+            cmd.Transaction = Transaktion
+            cmd.Parameters.AddWithValue("@Datum", Now.ToString)
+            cmd.Parameters.AddWithValue("@von", von.ToString)
+            cmd.Parameters.AddWithValue("@bis", bis.ToString)
+            cmd.Parameters.AddWithValue("@Summe", Global_MonatAbSumme.ToString)
+            cmd.Parameters.AddWithValue("@Barsumme", Global_MonatAbBarSumme.ToString)
+            cmd.Parameters.AddWithValue("@Unbarsumme", Global_MonatAbUnBarSumme.ToString)
+            cmd.Parameters.AddWithValue("@MonatAbNr", MonatAbNr.ToString)
+            cmd.ExecuteNonQuery()
+            Transaktion.Commit()
+        Catch
+            Transaktion.Rollback()
+            conn.Close()
+            Throw
+        End Try
         conn.Close()
         cmd.Dispose()
     End Sub
 
     Private Sub btn_DruckAbbruch_Click(sender As Object, e As EventArgs) Handles btn_DruckAbbruch.Click
         Panel_MonAbAusgabe.Visible = False
+        LetzterModus = 0
     End Sub
 
     Private Sub btn_DruckBondrucker_Click(sender As Object, e As EventArgs) Handles btn_DruckBondrucker.Click
@@ -377,8 +387,12 @@ Public Class frm_Monatsabschluss
         Dim TopTest As Integer = 0
 
         ' x, y, Breite, Höhe
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(LeftTest, TopTest), New Point(LeftTest + Breite * 2, TopTest), CType(sender, Control).BackColor, Color.White), LeftTest, TopTest, Breite, Hoehe)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(LeftTest, TopTest, Breite, Hoehe))
+        Using Pinsel As New Drawing2D.LinearGradientBrush(New Point(LeftTest, TopTest), New Point(LeftTest + Breite * 2, TopTest), CType(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(Pinsel, LeftTest, TopTest, Breite, Hoehe)
+        End Using
+        Using Stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(Stift, New Rectangle(LeftTest, TopTest, Breite, Hoehe))
+        End Using
 
     End Sub
 End Class

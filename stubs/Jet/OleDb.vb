@@ -60,6 +60,12 @@ Namespace Global.System.Data.OleDb
             Close()
         End Sub
 
+        ' SQLite keeps one transaction per connection, so every command on it takes part.
+        Public Function BeginTransaction() As OleDbTransaction
+            If _db Is Nothing Then Throw New InvalidOperationException("The connection is not open.")
+            Return New OleDbTransaction(_db.BeginTransaction())
+        End Function
+
         Friend ReadOnly Property IsOpen As Boolean
             Get
                 Return _db IsNot Nothing
@@ -107,6 +113,22 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    Public NotInheritable Class OleDbTransaction
+        Private ReadOnly _tx As SqliteTransaction
+
+        Friend Sub New(tx As SqliteTransaction)
+            _tx = tx
+        End Sub
+
+        Public Sub Commit()
+            _tx.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            _tx.Rollback()
+        End Sub
+    End Class
+
     Public Enum OleDbType
         [Integer] = 3
     End Enum
@@ -142,6 +164,7 @@ Namespace Global.System.Data.OleDb
 
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()

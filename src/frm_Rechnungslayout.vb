@@ -554,10 +554,13 @@ erneut:
             Dim meiny0 As Integer = 0
             ' The gradient ends at twice the width, so the right edge reaches about half-way from
             ' BackColor to white.
-            e.Graphics.FillRectangle(New  _
-           Drawing2D.LinearGradientBrush(New Point(meinx0, meiny0), New Point(meinx0 + meinx * 2, meiny0), .BackColor, Color.White), meinx0, meiny0, meinx, meiny)
+            Using pinsel As New Drawing2D.LinearGradientBrush(New Point(meinx0, meiny0), New Point(meinx0 + meinx * 2, meiny0), .BackColor, Color.White)
+                e.Graphics.FillRectangle(pinsel, meinx0, meiny0, meinx, meiny)
+            End Using
 
-            e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(meinx0, meiny0, meinx, meiny))
+            Using stift As New Pen(Color.Gray, 1)
+                e.Graphics.DrawRectangle(stift, New Rectangle(meinx0, meiny0, meinx, meiny))
+            End Using
         End With
     End Sub
 

@@ -13,11 +13,12 @@ Public Class frm_Steuersatz
     Private Sub frm_Steuersatz_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
 
-        ' Text converts using the current culture; empty or non-numeric text throws here.
-        My.Settings.Steuersatz1 = CType(TextBox_Steuer1.Text, Double)
-        My.Settings.Steuersatz2 = CType(TextBox_Steuer2.Text, Double)
-        My.Settings.Steuersatz3 = CType(TextBox_Steuer3.Text, Double)
-        My.Settings.Steuersatz4 = CType(TextBox_Steuer4.Text, Double)
+        ' Text converts using the current culture; empty or non-numeric text keeps the saved rate.
+        Dim wert As Double
+        If Double.TryParse(TextBox_Steuer1.Text, wert) Then My.Settings.Steuersatz1 = wert
+        If Double.TryParse(TextBox_Steuer2.Text, wert) Then My.Settings.Steuersatz2 = wert
+        If Double.TryParse(TextBox_Steuer3.Text, wert) Then My.Settings.Steuersatz3 = wert
+        If Double.TryParse(TextBox_Steuer4.Text, wert) Then My.Settings.Steuersatz4 = wert
 
         ' Index 1 holds rate B, 2 holds A, 3 holds D and 4 holds C, matching the text box
         ' positions on the form.
@@ -54,14 +55,17 @@ Public Class frm_Steuersatz
         Dim posy As Integer = 0 'Startposition des Farbverlaufs in y-Richtung
 
         'Farbverlauf zeichnen
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(
+        Using pinsel As New Drawing2D.LinearGradientBrush(
                              New Point(posx, posy),
                              New Point(posx + ctrlBreite * 2, posy),
-                             CType(sender, Control).BackColor, Color.White),
-                             posx, posy, ctrlBreite, ctrlHoehe)
+                             CType(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(pinsel, posx, posy, ctrlBreite, ctrlHoehe)
+        End Using
 
         'Rahmen einzeichnen
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(posx, posy, ctrlBreite, ctrlHoehe))
+        Using stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(stift, New Rectangle(posx, posy, ctrlBreite, ctrlHoehe))
+        End Using
 
     End Sub
 

@@ -11,7 +11,9 @@ Public Class frm_about
         Dim y As Integer = 0
         ' The gradient ends at twice the width, so the right edge gets the colour halfway between
         ' BackColor and white, not pure white.
-        e.Graphics.FillRectangle(New System.Drawing.Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + Width * 2, y), CType(sender, Control).BackColor, Color.White), x, y, Width, Height)
+        Using brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + Width * 2, y), CType(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(brush, x, y, Width, Height)
+        End Using
     End Sub
 
 

@@ -208,8 +208,17 @@ Public Class frm_backoffice
                     ' itself.
                     Verzeichnis = Strings.Left(CommonPfad, Len(CommonPfad) - Len(Dateiname))
 
-                    If Not System.IO.Directory.Exists(System.IO.Path.Combine(TempDir, Verzeichnis)) Then System.IO.Directory.CreateDirectory(System.IO.Path.Combine(TempDir, Verzeichnis))
-                    FileCopy(Dateipfad, IO.Path.Combine(TempDir, CommonPfad))
+                    Try
+                        If Not System.IO.Directory.Exists(System.IO.Path.Combine(TempDir, Verzeichnis)) Then System.IO.Directory.CreateDirectory(System.IO.Path.Combine(TempDir, Verzeichnis))
+                        FileCopy(Dateipfad, IO.Path.Combine(TempDir, CommonPfad))
+                    Catch ex As Exception
+                        MessageBox.Show("Es ist ein Problem bei der Datensicherung aufgetreten:" & vbCrLf & vbCrLf & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Me.Cursor = Cursors.Default
+                        lbl_Sicherungstext.Visible = False
+                        ProgressBar_Sicherung.Visible = False
+                        Me.Enabled = True
+                        Exit Sub
+                    End Try
                 End If
             Next
 
@@ -393,13 +402,17 @@ Beginn:
             ' The file name is appended directly, so ObsaLio_Datenverzeichnis must end with a
             ' separator. The UPDATE has no WHERE clause and resets every customer row.
             Dim dbKonDONIT As New Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & ObsaLio_Datenverzeichnis & "Gast.mdb; Jet OLEDB:Database Password=;")
-            Dim dbcmd As OleDbCommand
+            Dim dbcmd As OleDbCommand = Nothing
             Dim dbstr As String = "UPDATE Gast SET Punktestand = 0, Kontostand = 0"
-            dbKonDONIT.Open()
-            dbcmd = New Data.OleDb.OleDbCommand(dbstr, dbKonDONIT)
-            dbcmd.ExecuteNonQuery()
-            dbKonDONIT.Close()
-            dbcmd.Dispose()
+            Try
+                dbKonDONIT.Open()
+                dbcmd = New Data.OleDb.OleDbCommand(dbstr, dbKonDONIT)
+                dbcmd.ExecuteNonQuery()
+            Finally
+                dbKonDONIT.Close()
+                If dbcmd IsNot Nothing Then dbcmd.Dispose()
+                dbKonDONIT.Dispose()
+            End Try
 
             MessageBox.Show("Die Kontostände und Punktestände wurden gelöscht.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             SchreibeAenderungsProtokollEintrag(0, 0, 0, 0, "Kontostände Punktestände gelöscht", "", 0)
@@ -730,9 +743,9 @@ Beginn:
         ' Queried before printing; the EFSTA_STATE_ values written below are read after this call.
         EFSTA_status = GetEFSTA_STATE_V2()
 
-        ' The dialog result is not checked; the device is taken from PrinterSettings.PrinterName
-        ' in every case.
-        PrintDialog1.ShowDialog()
+        ' Cancelling the dialog ends here; otherwise the device is taken from
+        ' PrinterSettings.PrinterName.
+        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If Document.IsOpen Then Document.CloseDoc()
         Document.OpenDoc()
@@ -827,6 +840,7 @@ Beginn:
         REF_Y += Document.nHeight + 6
 
         Document.PrintDoc(False)
+        Document.CloseDoc()
 
     End Sub
 
@@ -844,6 +858,7 @@ Beginn:
         ' white. Example: width 808 puts the end point at 1614.
         Dim Verlauf As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(StartX + bisHoehe * 2, 0), DirectCast(sender, Control).BackColor, Color.White)
         e.Graphics.FillRectangle(Verlauf, 0, 0, bisHoehe, bisBreite)
+        Verlauf.Dispose()
 
     End Sub
 

@@ -167,6 +167,9 @@ Public Class FiskalTests
 
         Aktiviere()
         Backoffice.NullbelegStartbelegMonatsbelegJahresbelegDruckenToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain("Nullbeleg", Journal())
+        Bearbeiter("DialogForm") = Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Backoffice.NullbelegStartbelegMonatsbelegJahresbelegDruckenToolStripMenuItem.PerformClick()
 
         Assert.Contains("Nullbeleg erstellen: Möchten Sie wirklich einen Startbeleg/Monatsbeleg/Jahresbeleg erstellen?", Meldungen)
         Assert.Matches("""TN"":""Nullbeleg\d{12}"",""T"":""0.00""", Journal())

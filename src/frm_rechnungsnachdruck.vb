@@ -231,24 +231,26 @@ RechnungNachdrucken:
             ' passed IsNumeric, e.g. 12.5 becomes 12.
             db_command.Parameters.AddWithValue("@Rechnungsnummer", CLng(TextBox_Rechnungsnummer.Text))
             verbindung.Open()
-
-            db_reader = db_command.ExecuteReader()
-            Do While db_reader.Read
-                Rechnungsnummer = db_reader.Item("Rechnungsnummer")
-                .DruckArtikel(z).Artikelbezeichnung = db_reader.Item("Bezeichnung")
-                If Trim(.DruckArtikel(z).Artikelbezeichnung = "") Then .DruckArtikel(z).Artikelbezeichnung = "-"
-                .DruckArtikel(z).Artikelnummer = db_reader.Item("PLU")
-                .DruckArtikel(z).Menge = db_reader.Item("Menge")
-                .DruckArtikel(z).Preis = db_reader.Item("Verkaufspreis")
-                .DruckArtikel(z).Steuer = db_reader.Item("Steuer")
-                .DruckArtikel(z).Zusatztext = ""
-                .DruckArtikel(z).InterneSubID = z
-                .DruckArtikel(z).InterneID = z
-                .DruckArtikel(z).Untertisch = 0
-                z += 1
-            Loop
-            db_reader.Close()
-            verbindung.Close()
+            Try
+                db_reader = db_command.ExecuteReader()
+                Do While db_reader.Read
+                    Rechnungsnummer = db_reader.Item("Rechnungsnummer")
+                    .DruckArtikel(z).Artikelbezeichnung = db_reader.Item("Bezeichnung")
+                    If Trim(.DruckArtikel(z).Artikelbezeichnung = "") Then .DruckArtikel(z).Artikelbezeichnung = "-"
+                    .DruckArtikel(z).Artikelnummer = db_reader.Item("PLU")
+                    .DruckArtikel(z).Menge = db_reader.Item("Menge")
+                    .DruckArtikel(z).Preis = db_reader.Item("Verkaufspreis")
+                    .DruckArtikel(z).Steuer = db_reader.Item("Steuer")
+                    .DruckArtikel(z).Zusatztext = ""
+                    .DruckArtikel(z).InterneSubID = z
+                    .DruckArtikel(z).InterneID = z
+                    .DruckArtikel(z).Untertisch = 0
+                    z += 1
+                Loop
+                db_reader.Close()
+            Finally
+                verbindung.Close()
+            End Try
 
             If Rechnungsnummer = 0 Then
                 MessageBox.Show("Rechnung " & TextBox_Rechnungsnummer.Text & " wurde im System nicht gefunden!", "Ungülige Rechnungsnummer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -308,7 +310,7 @@ RechnungNachdrucken:
             Dim Rechnungsnummer As String = ""
 
             '############## Datenbankverbindund ###########################
-            Dim DB_Umsatz As String = IO.Path.Combine(ObsaLio_Datenverzeichnis, "Umsaetze.mdb")
+            Dim DB_Umsatz As String = IO.Path.Combine(ObsaLio_Datenverzeichnis, ComboBox_Datenbank.Text)
             Dim verbindung As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & DB_Umsatz & "; Jet OLEDB:Database Password=" & DatenbankPasswort & ";")
             Dim db_command As New OleDbCommand()
             db_command.Connection = verbindung
@@ -410,38 +412,40 @@ RechnungNachdrucken:
         db_command.CommandText = "SELECT TOP " + MaxRechnungenZeigen.ToString + " * FROM Rechnungen ORDER by Rechnungsnummer DESC"
         ' The query returns at most MaxRechnungenZeigen rows, newest invoice number first.
         verbindung.Open()
+        Try
+            db_reader = db_command.ExecuteReader()
+            Do While db_reader.Read
+                Dim maltext As ListViewItem
+                '##########################################################################################################
 
-        db_reader = db_command.ExecuteReader()
-        Do While db_reader.Read
-            Dim maltext As ListViewItem
-            '##########################################################################################################
+                maltext = listview_rechnungen.Items.Add(db_reader.Item("Rechnungsnummer").ToString) 'Rechnungsnummer
+                maltext.UseItemStyleForSubItems = False
+                maltext.SubItems.Add(db_reader.Item("Tisch").ToString) ' Tischnummer
+                ' The total is cash plus non-cash, e.g. 12.50 + 7.30 is shown as 19.80 with two
+                ' decimals in the current culture. A DBNull in either field makes the addition throw.
+                maltext.SubItems.Add(FormatNumber(db_reader.Item("SummeBar") + db_reader.Item("SummeUnBar"), 2)) 'Summe
+                maltext.SubItems.Add(db_reader.Item("Bedienernummer").ToString) 'Bediener ID / Nummer
+                maltext.SubItems.Add(db_reader.Item("BedienerName").ToString) 'Bedienername
+                maltext.SubItems.Add(db_reader.Item("Datum").ToString) 'Rechnungsdatum
+                maltext.SubItems.Add(db_reader.Item("Buchungsnummer").ToString) 'Buchungsnummer
+                maltext.SubItems.Add(db_reader.Item("Zahlart").ToString) 'Zahlweise
+                maltext.SubItems.Add(db_reader.Item("Gast").ToString) 'Kunde / Kundenname
+                maltext.SubItems.Add(db_reader.Item("Kassenstation").ToString) 'Kassenstation
+                maltext.SubItems.Add(FormatNumber(db_reader.Item("Gegeben"), 2)) 'Gegeben
+                maltext.SubItems.Add(FormatNumber(db_reader.Item("Rueckgeld"), 2)) 'Rückgeld
+                maltext.SubItems.Add(db_reader.Item("Info_memo").ToString) 'Info_Memo
+                maltext.SubItems.Add(FormatNumber(db_reader.Item("Summebar"), 2)) 'Bar
+                maltext.SubItems.Add(FormatNumber(db_reader.Item("Summeunbar"), 2)) 'UnBar
+                maltext.SubItems.Add(db_reader.Item("TagabNr").ToString) 'Tagab (Ausgabe und Lieferung)
+                ' Index 16 is read by the preview and the reprint as the check-sum payload.
+                maltext.SubItems.Add(db_reader.Item("Pruefsumme").ToString) 'Prüfsumme für Codes und QR-Codes
+                '#####################################################################################################################
 
-            maltext = listview_rechnungen.Items.Add(db_reader.Item("Rechnungsnummer").ToString) 'Rechnungsnummer
-            maltext.UseItemStyleForSubItems = False
-            maltext.SubItems.Add(db_reader.Item("Tisch").ToString) ' Tischnummer
-            ' The total is cash plus non-cash, e.g. 12.50 + 7.30 is shown as 19.80 with two
-            ' decimals in the current culture. A DBNull in either field makes the addition throw.
-            maltext.SubItems.Add(FormatNumber(db_reader.Item("SummeBar") + db_reader.Item("SummeUnBar"), 2)) 'Summe
-            maltext.SubItems.Add(db_reader.Item("Bedienernummer").ToString) 'Bediener ID / Nummer
-            maltext.SubItems.Add(db_reader.Item("BedienerName")) 'Bedienername
-            maltext.SubItems.Add(db_reader.Item("Datum").ToString) 'Rechnungsdatum
-            maltext.SubItems.Add(db_reader.Item("Buchungsnummer").ToString) 'Buchungsnummer
-            maltext.SubItems.Add(db_reader.Item("Zahlart").ToString) 'Zahlweise
-            maltext.SubItems.Add(db_reader.Item("Gast").ToString) 'Kunde / Kundenname
-            maltext.SubItems.Add(db_reader.Item("Kassenstation").ToString) 'Kassenstation
-            maltext.SubItems.Add(FormatNumber(db_reader.Item("Gegeben"), 2)) 'Gegeben
-            maltext.SubItems.Add(FormatNumber(db_reader.Item("Rueckgeld"), 2)) 'Rückgeld
-            maltext.SubItems.Add(db_reader.Item("Info_memo").ToString) 'Info_Memo
-            maltext.SubItems.Add(FormatNumber(db_reader.Item("Summebar"), 2)) 'Bar
-            maltext.SubItems.Add(FormatNumber(db_reader.Item("Summeunbar"), 2)) 'UnBar
-            maltext.SubItems.Add(db_reader.Item("TagabNr").ToString) 'Tagab (Ausgabe und Lieferung)
-            ' Index 16 is read by the preview and the reprint as the check-sum payload.
-            maltext.SubItems.Add(db_reader.Item("Pruefsumme").ToString) 'Prüfsumme für Codes und QR-Codes
-            '#####################################################################################################################
-
-        Loop
-        db_reader.Close()
-        verbindung.Close()
+            Loop
+            db_reader.Close()
+        Finally
+            verbindung.Close()
+        End Try
 
 
     End Sub
@@ -602,8 +606,10 @@ RechnungNachdrucken:
         Dim h As Integer = CType(sender, Control).Height - 1
         Dim x As Integer = 0
         Dim y As Integer = 0
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + (w * 2), y), CType(sender, Control).BackColor, Color.White), x, y, w, h)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(x, y, w, h))
+        Using Pinsel As New Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + (w * 2), y), CType(sender, Control).BackColor, Color.White), Stift As New Pen(Color.Gray, 1)
+            e.Graphics.FillRectangle(Pinsel, x, y, w, h)
+            e.Graphics.DrawRectangle(Stift, New Rectangle(x, y, w, h))
+        End Using
 
     End Sub
 

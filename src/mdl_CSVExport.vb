@@ -35,7 +35,9 @@ Module mdl_CSVExport
                         If Not Convert.IsDBNull(dr(iterator)) Then
                             ' ToString follows the current culture, so numbers and dates appear in
                             ' regional format, e.g. 12,5 under a German culture.
-                            sw.Write(dr(iterator).ToString)
+                            Dim Wert As String = dr(iterator).ToString
+                            If Wert.Contains(Trennzeichen) OrElse Wert.Contains("""") OrElse Wert.Contains(vbCr) OrElse Wert.Contains(vbLf) Then Wert = """" & Wert.Replace("""", """""") & """"
+                            sw.Write(Wert)
                         End If
                         ' Wird nur ein Trennzeichen hinzugefügt, wenn das Feld-Nr < letztes Feld ist:
                         If iterator < maxSpalte Then sw.Write(Trennzeichen)
@@ -73,10 +75,10 @@ Module mdl_CSVExport
                 ' the minute.
                 ds.DataSetName = "BONiteasy_XML_Export_" & Now.ToString("dd.MM.yyyy_HH.mm")
                 ds.Tables(0).TableName = Zusatzinfo
-                ' Replace changes every lowercase "csv" anywhere in the path, not just the
+                ' Replace changes every lowercase "csv" anywhere in the file name, not just the
                 ' extension, and it is case-sensitive. For example, Rechnungen.csv becomes
                 ' Rechnungen.xml, but Rechnungen.CSV stays as it is.
-                Dim XMLDatei As String = CSVDatei.Replace("csv", "xml")
+                Dim XMLDatei As String = Path.Combine(Path.GetDirectoryName(CSVDatei), Path.GetFileName(CSVDatei).Replace("csv", "xml"))
                 ' IgnoreSchema writes only the rows, without an inline XSD schema.
                 ds.WriteXml(XMLDatei, System.Data.XmlWriteMode.IgnoreSchema)
             End If

@@ -69,9 +69,12 @@ Module mdl_Datenbank
         TabellenDefinition &= ")"
         Befehl = New OleDbCommand(TabellenDefinition, Verb)
         ' This fails if the table already exists, and the exception goes to the caller.
-        Befehl.ExecuteNonQuery()
-        Verb.Close()
-        Befehl.Dispose()
+        Try
+            Befehl.ExecuteNonQuery()
+        Finally
+            Verb.Close()
+            Befehl.Dispose()
+        End Try
     End Sub
 
 
@@ -88,6 +91,7 @@ Module mdl_Datenbank
         Dim objCat = CreateObject("ADOX.Catalog")
         ' Create fails if the file already exists. Here the password applies to the given path.
         objCat.Create("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";")
+        objCat.ActiveConnection.Close()
 
         ' http://stackoverflow.com/questions/2876055/reading-class-member-variables-by-subscript-metaprogramming
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";"
@@ -188,7 +192,12 @@ Module mdl_Datenbank
             rv = Befehl.ExecuteScalar()
         Catch
             MsgBox("2 - Datenbank beschäftigt. Bitte klicken Sie auf 'OK' um fortzufahren!", MsgBoxStyle.Information, "Datenbank beschäftigt")
-            rv = Befehl.ExecuteScalar()
+            Try
+                rv = Befehl.ExecuteScalar()
+            Catch
+                Verb.Close()
+                Throw
+            End Try
         End Try
 
         ' Zero means no row still carries this station's key, because another terminal updated it
@@ -243,7 +252,13 @@ Module mdl_Datenbank
         Catch
             MsgBox("200 - Änderungsprotokoll-Datenbank beschäftigt. Bitte klicken Sie auf 'OK' um fortzufahren!", MsgBoxStyle.Information, "Datenbank beschäftigt")
             Warte(2)
-            Befehl.ExecuteNonQuery()
+            Try
+                Befehl.ExecuteNonQuery()
+            Catch
+                Verb.Close()
+                Befehl.Dispose()
+                Throw
+            End Try
         End Try
         Verb.Close()
         Befehl.Dispose()
@@ -327,7 +342,14 @@ Module mdl_Datenbank
         ' instead of returning False.
         MyCommand.CommandText = "SELECT * FROM " & Tabellenname
         Dim dsTablStruktur As DataTable
-        Dim oleDbDataReader As OleDbDataReader = MyCommand.ExecuteReader()
+        Dim oleDbDataReader As OleDbDataReader
+        Try
+            oleDbDataReader = MyCommand.ExecuteReader()
+        Catch
+            verbindung.Close()
+            MyCommand.Dispose()
+            Throw
+        End Try
 
         dsTablStruktur = oleDbDataReader.GetSchemaTable
         Dim row As DataRow

@@ -13,7 +13,12 @@ Namespace Global.ADOX
             Dim file = Global.System.Data.OleDb.JetSql.DataSourceOf(connectString)
             If IO.File.Exists(file) Then Throw New IOException("Database already exists.")
             IO.File.Create(file).Dispose()
+            ActiveConnection = New Global.System.Data.OleDb.OleDbConnection(connectString)
+            ActiveConnection.Open()
         End Sub
+
+        ''' <summary>The connection to the new database that Create leaves open.</summary>
+        Public Property ActiveConnection As Global.System.Data.OleDb.OleDbConnection
     End Class
 
 End Namespace

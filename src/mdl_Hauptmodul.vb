@@ -1807,6 +1807,7 @@ Wiederholen:
     ''' </summary>
     Public Function GetCurrentIpV4AddressString() As String
         Dim ipAdresse As IPAddress = GetCurrentIpV4Address()
+        If ipAdresse Is Nothing Then Return ""
         Return ipAdresse.ToString()
     End Function
 

@@ -21,7 +21,7 @@ Module mdl_Internetzeit
         ' If the internet time is null then the internet is probably not reacheable
         ' Then we stop any further execution of the subroutine
 
-        Dim dCorrectTime As DateTime = dInternetTime.AddHours(GMTDiff(Now))
+        Dim dCorrectTime As DateTime = dInternetTime.Add(TimeZone.CurrentTimeZone.GetUtcOffset(Now))
         ' We correct the received time from the internet by the GMT offset 
         Dim iTimeDiff As Long
         iTimeDiff = SecondsDifference(Now, dCorrectTime)
@@ -51,15 +51,16 @@ Module mdl_Internetzeit
         Dim iSeconds As Integer = tsDifference.Seconds
         Dim iMinutes As Integer = tsDifference.Minutes
         Dim iHours As Integer = tsDifference.Hours
+        Dim iDays As Integer = tsDifference.Days
 
-        ' Days of the span are ignored, so a difference of one day and 10 seconds yields 10.
-        SecondsDifference = (iSeconds + iMinutes * 60 + iHours * 3600)
+        ' Days of the span are included, so a difference of one day and 10 seconds yields 86410.
+        SecondsDifference = (iSeconds + iMinutes * 60 + iHours * 3600 + iDays * 86400)
         ' This subroutine calculates the seconds difference between two times.
     End Function
 
     Private Function GetNISTTime(ByVal host As String) As DateTime
-        Dim client As TcpClient
-        Dim reader As StreamReader
+        Dim client As TcpClient = Nothing
+        Dim reader As StreamReader = Nothing
         Dim UtcTime As Object
         Dim data As String
 
@@ -78,6 +79,9 @@ Module mdl_Internetzeit
             Return (Nothing)
         Catch ex As Exception
             Return (Nothing)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If client IsNot Nothing Then client.Close()
         End Try
 
         Try
@@ -103,7 +107,7 @@ Module mdl_Internetzeit
             If jd < 15020 Then
                 Return (Nothing)
             End If
-            If jd > 51544 Then
+            If jd >= 51544 Then
                 yr += 2000
             Else
                 yr += 1900
@@ -111,7 +115,7 @@ Module mdl_Internetzeit
 
             GetNISTTime = New DateTime(yr, mo, dy, hr, mm, sc)
         Catch ex As Exception
-            GetNISTTime = DateTime.Now
+            GetNISTTime = Nothing
         End Try
 
     End Function

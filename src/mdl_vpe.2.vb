@@ -451,11 +451,20 @@ Partial Module mdl_vpe
                                     Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge, VpeControl.VFREE, "Menge")
                                     Report.WriteBox(LinkeMarge + 1.5, RenderHoehe, RechteMarge, VpeControl.VFREE, "Artikelbezeichnung")
                                     Report.TextAlignment = IDEALSoftware.VpeEnhanced.TextAlignment.Right
-                                    ' This header always shows gross captions and the Einzel
-                                    ' column, whatever the Einzelpreise and NettoAufRechnung
-                                    ' settings are.
-                                    Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge, VpeControl.VFREE, "Gesamt")
-                                    Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge - 3, VpeControl.VFREE, "Einzel")
+                                    ' This header follows the Einzelpreise and NettoAufRechnung
+                                    ' settings, like the other column headers.
+                                    If DruckFormular(Formularnummer).Einzelpreise Then
+                                        If My.Settings.NettoAufRechnung Then
+                                            Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge - 3, VpeControl.VFREE, "Einzel netto")
+                                        Else
+                                            Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge - 3, VpeControl.VFREE, "Einzel")
+                                        End If
+                                    End If
+                                    If My.Settings.NettoAufRechnung Then
+                                        Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge, VpeControl.VFREE, "Gesamt netto")
+                                    Else
+                                        Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge, VpeControl.VFREE, "Gesamt")
+                                    End If
                                     Report.WriteBox(LinkeMarge, RenderHoehe, RechteMarge - 6, VpeControl.VFREE, "Steuer")
 
                                     RenderHoehe += Report.nHeight

@@ -364,7 +364,7 @@ Partial Module mdl_vpe
                             Call Report.WriteBox(breite - 0.2, RenderHoehe, breite + 0.2, VpeControl.VFREE, SteuerFlag(SteuerIndex))
                         End If
                         zusatztext2 = ""
-                        If DruckFormular(NummerFormular).ArtikelZusatztext Then
+                        If DruckFormular(NummerFormular).ArtikelZusatztext And Rechnungsdaten.DruckArtikel(j).Zusatztext <> "" Then
                             Artikeltext2 = vbNewLine & Rechnungsdaten.DruckArtikel(j).Zusatztext
                         Else
                             Artikeltext2 = ""

@@ -81,15 +81,19 @@ Partial Module mdl_vpe
         End While
         rdr.Close()
         cnn.Close()
-        ' cmd is reused below for a query without a placeholder, so the operator parameter has to
-        ' be removed first.
+        ' cmd is reused below, so the operator parameter has to be removed first.
         cmd.Parameters.Clear()
 
         cmd.Connection = cnn
-        ' This query has no operator filter. The totals, tax rates, payment types and hourly
-        ' figures therefore cover every operator even when MitarbeiterVorwahl is set. The bill
-        ' count, the basket average and the article list are filtered per operator.
-        cmd.CommandText = "SELECT * FROM Rechnungen WHERE TagabNr=" & NachdruckTagabNr.ToString & " AND Datum BETWEEN #" & StartGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "# AND #" & EndGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "#"
+        ' When MitarbeiterVorwahl is set, the totals, tax rates, payment types and hourly
+        ' figures, the bill count, the basket average and the article list are all filtered
+        ' per operator.
+        If MitarbeiterVorwahl <> "" Then
+            cmd.CommandText = "SELECT * FROM Rechnungen WHERE Bedienername = ? AND TagabNr=" & NachdruckTagabNr.ToString & " AND Datum BETWEEN #" & StartGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "# AND #" & EndGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "#"
+            cmd.Parameters.AddWithValue("@Bedienername", MitarbeiterVorwahl)
+        Else
+            cmd.CommandText = "SELECT * FROM Rechnungen WHERE TagabNr=" & NachdruckTagabNr.ToString & " AND Datum BETWEEN #" & StartGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "# AND #" & EndGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "#"
+        End If
 
         cnn.Open()
         Dim Tische(MaxTischAnzahlEver) As Double
@@ -180,6 +184,7 @@ Partial Module mdl_vpe
         End While
         rdr.Close()
         cnn.Close()
+        cmd.Parameters.Clear()
 
         'Umsätze extractor
         Dim Umsatze As mdl_Hauptmodul.UmsaetzeAbschluss()
@@ -856,9 +861,9 @@ Partial Module mdl_vpe
         VPEReport.Line(x, RenderHoehe, y, RenderHoehe)
         RenderHoehe = RenderHoehe + 0.1
 
-        ' Only payment slots 1 to 3 are printed, meaning the first three types found in reading
-        ' order.
-        For i = 1 To 3
+        ' All payment slots 1 to 200 are printed in reading order, followed by slot 201
+        ' "Teilbetrag bar".
+        For i = 1 To 201
             If Zahlarten(i) <> "" Then
 
                 VPEReport.TextAlignment = TextAlignment.Left
@@ -982,9 +987,9 @@ Partial Module mdl_vpe
         VPEReport.TextAlignment = TextAlignment.Center
         VPEReport.WriteBox(x, RenderHoehe, y, VpeControl.VFREE, "ObsaLio ©" & Now.Year.ToString & " torlevia.at Software")
 
-        ' Runs in both modes: the page height is set to the last written position plus 1, which
+        ' On the receipt only: the page height is set to the last written position plus 1, which
         ' trims the receipt strip to its content.
-        VPEReport.PageHeight = RenderHoehe + 1
+        If AufBonDrucker = True Then VPEReport.PageHeight = RenderHoehe + 1
         VPEReport.Preview()
 
     End Sub

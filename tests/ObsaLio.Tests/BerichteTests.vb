@@ -96,6 +96,8 @@ Public Class BerichteTests
         Assert.Equal(30.0, CDbl(Sql("SELECT Summe FROM Tagesabschluesse WHERE TagabNr = 1 AND AnzahlRechnungen = 2")), 2)
         Assert.Contains("Gesamtumsatz brutto:  30,00", Abschluss)
         Assert.True(IstPdf("Tagesabschluss_1.pdf"))
+        Assert.All(Text.RegularExpressions.Regex.Matches(File.ReadAllText(Path.Combine(ObsaLio_Datenverzeichnis, "PDF", "Tagesabschluss_1.pdf")), "/MediaBox\s*\[[^\]]*\]").Cast(Of Text.RegularExpressions.Match)(),
+                   Sub(m) Assert.Equal("/MediaBox[0 0 595.276 841.89]", m.Value))
         Assert.Equal("Tagesabschluss PDF " & Tag1.ToString & " - " & Today.AddDays(-1).ToString, Protokoll("Eintragart = 1"))
         Assert.Contains("Tagesabschluss Kopie", Nachdruck)
         Assert.Contains("Gesamtumsatz brutto:  30,00", Nachdruck)

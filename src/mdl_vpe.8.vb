@@ -51,6 +51,10 @@ Partial Module mdl_vpe
         DBCommand.CommandText = "SELECT AVG(SummeBar) AS SummeBarMittelwert, AVG(SummeUnbar) AS SummeUnbarMittelwert FROM Rechnungen WHERE Datum BETWEEN #" & _
             ZeitvonMinusEins.ToString("yyyy-MM-dd HH:mm:ss") & "# AND #" & _
             ZeitbisPlusEins.ToString("yyyy-MM-dd HH:mm:ss") & "#"
+        If BedienernummerFuerAuswertung <> 0 Then
+            DBCommand.CommandText = DBCommand.CommandText & " AND Bedienernummer=?"
+            DBCommand.Parameters.AddWithValue("@Bedienernummer", BedienernummerFuerAuswertung)
+        End If
 
         ' One connection is opened and closed in turn for every query. Each Open must be paired
         ' with a Close before the next one, because opening an already open connection throws.
@@ -78,6 +82,7 @@ Partial Module mdl_vpe
             DBReader.Close()
             DBConnection.Close()
         End Try
+        DBCommand.Parameters.Clear()
 
 
         'Mengen, Umsätze und Namen lesen

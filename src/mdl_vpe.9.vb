@@ -40,14 +40,20 @@ Partial Module mdl_vpe
         rep.TextAlignment = TextAlignment.Center
         If mdl_Hauptmodul.DruckFormular(df).Infotext1 = True Then
             ' Line feeds become spaces so the text flows as one paragraph across the box width.
+            rep.RenderBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(4).Replace(Chr(10), " "))
+            RenderHoehe += rep.nHeight - rep.nRenderHeight
             rep.WriteBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(4).Replace(Chr(10), " "))
             RenderHoehe -= rep.nHeight
         End If
         If mdl_Hauptmodul.DruckFormular(df).Infotext2 = True Then
+            rep.RenderBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(5).Replace(Chr(10), " "))
+            RenderHoehe += rep.nHeight - rep.nRenderHeight
             rep.WriteBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(5).Replace(Chr(10), " "))
             RenderHoehe -= rep.nHeight
         End If
         If mdl_Hauptmodul.DruckFormular(df).Fusstext = True Then
+            rep.RenderBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(1).Replace(Chr(10), " "))
+            RenderHoehe += rep.nHeight - rep.nRenderHeight
             rep.WriteBox(2, RenderHoehe, 20, VpeControl.VFREE, mdl_Hauptmodul.RTFTexteFuerRechnungen(1).Replace(Chr(10), " "))
             RenderHoehe -= rep.nHeight
         End If

@@ -46,7 +46,7 @@ Namespace IDEALSoftware.VpeEnhanced
         ' Height of each page: PageHeight applies to the current page and the pages after it.
         Private ReadOnly _heights As New List(Of Double)
         Private _open As Boolean
-        Private _height As Double
+        Private _height As Double, _renderHeight As Double
         Private _pageWidth As Double = 21
         Private _pageHeight As Double = 29.7
         Private _pageFormat As PageFormat = PageFormat.A4
@@ -203,6 +203,20 @@ Namespace IDEALSoftware.VpeEnhanced
             If y2 = VFREE Then it.Y2 = y + MeasureHeight(it)
             Add(it)
         End Sub
+
+        ' Measures a box as WriteBox would write it, without putting it on the page.
+        Public Sub RenderBox(x As Double, y As Double, x2 As Double, y2 As Double, Text As String)
+            Dim it = NewItem(Kind.Text, x, y, x2, y2)
+            it.Text = If(Text, "")
+            _renderHeight = If(y2 = VFREE, MeasureHeight(it), y2 - y)
+        End Sub
+
+        ' Height in cm of the box last measured by RenderBox.
+        Public ReadOnly Property nRenderHeight As Double
+            Get
+                Return _renderHeight
+            End Get
+        End Property
 
         Public Sub Line(x As Double, y As Double, x2 As Double, y2 As Double)
             Add(NewItem(Kind.Line, x, y, x2, y2))

@@ -101,13 +101,20 @@ Module mdlprint
                     ' Restores normal error handling, so write errors reach the caller.
                     On Error GoTo 0
                     ' WriteLine also appends SerialPort.NewLine after characters 7 and 13.
-                    sport.WriteLine(Convert.ToChar(7) & Convert.ToChar(13))    'Control-7
-                    sport.Close()
+                    SchreibeKassenlade(sport)    'Control-7
                 End If
 
             Case Else
 
         End Select
+    End Sub
+
+    Private Sub SchreibeKassenlade(ByVal sport As System.IO.Ports.SerialPort)
+        Try
+            sport.WriteLine(Convert.ToChar(7) & Convert.ToChar(13))    'Control-7
+        Finally
+            sport.Close()
+        End Try
     End Sub
 
     Public Sub Piepser(ByVal printerName As String)

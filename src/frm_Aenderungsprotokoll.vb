@@ -388,7 +388,11 @@ Public Class frm_Aenderungsprotokoll
         Dim X = 0
         Dim Y = 0
         ' The gradient ends at twice the width, so the right edge is only halfway to white.
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(X, Y), New Point(X + Breite * 2, Y), DirectCast(sender, Control).BackColor, Color.White), X, Y, Breite, Hoehe)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(X, Y, Breite, Hoehe))
+        Using Pinsel As New LinearGradientBrush(New Point(X, Y), New Point(X + Breite * 2, Y), DirectCast(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(Pinsel, X, Y, Breite, Hoehe)
+        End Using
+        Using Stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(Stift, New Rectangle(X, Y, Breite, Hoehe))
+        End Using
     End Sub
 End Class

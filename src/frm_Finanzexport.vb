@@ -231,10 +231,14 @@ Public Class frm_Finanzexport
         'Die neue Füllung wird in der gleichen Farbe wie das Steuerelement 
         'beginnen und mit der Farbe weiß enden. Der Farbverlauf verläuft 
         'waagrecht vom Startpunkt aus: 
-        e.Graphics.FillRectangle(New System.Drawing.Drawing2D.LinearGradientBrush( _
-         New Point(x, y), New Point(x + breite * 2, y), CType(sender, Control).BackColor, Color.White), x, y, breite, höhe) 'breite * 2 = Schrittweite 
+        Using pinsel As New System.Drawing.Drawing2D.LinearGradientBrush( _
+         New Point(x, y), New Point(x + breite * 2, y), CType(sender, Control).BackColor, Color.White) 'breite * 2 = Schrittweite 
+            e.Graphics.FillRectangle(pinsel, x, y, breite, höhe)
+        End Using
         'jetzt noch die Umrandung zeichnen: 
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Drawing.Rectangle(x, y, breite, höhe))
+        Using stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(stift, New Drawing.Rectangle(x, y, breite, höhe))
+        End Using
     End Sub
 
 End Class

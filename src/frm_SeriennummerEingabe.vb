@@ -16,8 +16,12 @@ Public Class frm_SeriennummerEingabe
         Dim height As Integer = CType(sender, Control).Height - 1
         Dim x As Integer = 0
         Dim y As Integer = 0
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + width * 2, y), CType(sender, Control).BackColor, Color.White), x, y, width, height)
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(x, y, width, height))
+        Using pinsel As New Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + width * 2, y), CType(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(pinsel, x, y, width, height)
+        End Using
+        Using stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(stift, New Rectangle(x, y, width, height))
+        End Using
     End Sub
 
     Private Sub frm_SeriennummerEingabe_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -731,10 +731,13 @@ Public Class frm_belegsuche
 
             ' The gradient spans twice the width, so the right edge is only about halfway to
             ' white.
-            Dim br As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + w * 2, y), .BackColor, Color.White)
-            e.Graphics.FillRectangle(br, x, y, w, h)
+            Using br As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(x, y), New Point(x + w * 2, y), .BackColor, Color.White)
+                e.Graphics.FillRectangle(br, x, y, w, h)
+            End Using
 
-            e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(x, y, w, h))
+            Using stift As New Pen(Color.Gray, 1)
+                e.Graphics.DrawRectangle(stift, New Rectangle(x, y, w, h))
+            End Using
 
         End With
 

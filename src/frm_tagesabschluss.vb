@@ -840,15 +840,18 @@ Public Class frm_tagesabschluss
 
         ' The gradient runs over twice the width, so only the first half shows. Example: width
         ' 1008 reaches about half-way to white at the right edge.
-        e.Graphics.FillRectangle(
-            New Drawing2D.LinearGradientBrush(
+        Using Pinsel As New Drawing2D.LinearGradientBrush(
                 New Point(x, y),
                 New Point(x + Wd * 2, y),
                 MyControl.BackColor,
                 Color.White
-            ), x, y, Wd, Ht)
+            )
+            e.Graphics.FillRectangle(Pinsel, x, y, Wd, Ht)
+        End Using
 
-        e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(x, y, Wd, Ht))
+        Using Stift As New Pen(Color.Gray, 1)
+            e.Graphics.DrawRectangle(Stift, New Rectangle(x, y, Wd, Ht))
+        End Using
 
     End Sub
 

@@ -233,7 +233,11 @@ Partial Public Class Frm_Hauptfenster
 
     Private Sub ComboBox_Steuersatz_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox_Steuersatz.KeyUp
         ' Wenn der Kunde statt eines Kommas einen Punkt eingibt -> korrigieren!
-        If InStr(ComboBox_Steuersatz.Text, ".") Then ComboBox_Steuersatz.Text = Replace(ComboBox_Steuersatz.Text, ".", ",")
+        If InStr(ComboBox_Steuersatz.Text, ".") Then
+            Dim pos As Integer = ComboBox_Steuersatz.SelectionStart
+            ComboBox_Steuersatz.Text = Replace(ComboBox_Steuersatz.Text, ".", ",")
+            ComboBox_Steuersatz.SelectionStart = pos
+        End If
     End Sub
 
 End Class

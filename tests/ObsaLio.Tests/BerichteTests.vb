@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Jobs of the back office (jobs.md J15-J19, J31).</summary>
+''' <summary>Jobs of the back office.</summary>
 Public Class BerichteTests
 
     Public Sub New()

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Reflection
 
 ''' <summary>
-''' EFSTA fiscal register jobs (jobs.md J22, J23, 2 C) against the register stand-in on
+''' EFSTA fiscal register jobs against the register stand-in on
 ''' 127.0.0.1:5618. Each test signs under a till number of its own, so the register's journal of
 ''' other runs does not matter.
 ''' </summary>

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Jobs of the register window (jobs.md J1-J14).</summary>
+''' <summary>Jobs of the register window.</summary>
 Public Class KasseTests
 
     Public Sub New()

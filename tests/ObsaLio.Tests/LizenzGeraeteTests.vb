@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Licence and device jobs (jobs.md J12, J32-J39): serial number, online licence extension,
+''' Licence and device jobs: serial number, online licence extension,
 ''' update, remote maintenance, on-screen keyboard, USB and smart card check, PRO functions.
 ''' No dongle is found, and neither the licence nor the update server can be reached.
 ''' </summary>

@@ -3,8 +3,7 @@ Imports System.IO.Compression
 Imports System.Reflection
 
 ''' <summary>
-''' Article keys, tax rates, invoice layout, financial export, database copy, backup and resets
-''' (jobs.md J10, J20, J21, J24-J30).
+''' Article keys, tax rates, invoice layout, financial export, database copy, backup and resets.
 ''' </summary>
 Public Class VerwaltungTests
 

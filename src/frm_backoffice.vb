@@ -401,17 +401,17 @@ Beginn:
 
             ' The file name is appended directly, so ObsaLio_Datenverzeichnis must end with a
             ' separator. The UPDATE has no WHERE clause and resets every customer row.
-            Dim dbKonDONIT As New Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & ObsaLio_Datenverzeichnis & "Gast.mdb; Jet OLEDB:Database Password=;")
+            Dim dbKonGast As New Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & ObsaLio_Datenverzeichnis & "Gast.mdb; Jet OLEDB:Database Password=;")
             Dim dbcmd As OleDbCommand = Nothing
             Dim dbstr As String = "UPDATE Gast SET Punktestand = 0, Kontostand = 0"
             Try
-                dbKonDONIT.Open()
-                dbcmd = New Data.OleDb.OleDbCommand(dbstr, dbKonDONIT)
+                dbKonGast.Open()
+                dbcmd = New Data.OleDb.OleDbCommand(dbstr, dbKonGast)
                 dbcmd.ExecuteNonQuery()
             Finally
-                dbKonDONIT.Close()
+                dbKonGast.Close()
                 If dbcmd IsNot Nothing Then dbcmd.Dispose()
-                dbKonDONIT.Dispose()
+                dbKonGast.Dispose()
             End Try
 
             MessageBox.Show("Die Kontostände und Punktestände wurden gelöscht.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -848,16 +848,15 @@ Beginn:
     Private Sub Farbverlauf_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
 
 
-        ' bisHoehe holds the width minus 1, and bisBreite the height minus 1.
-        Dim bisHoehe As Integer = DirectCast(sender, Control).Width - 1
-        Dim bisBreite As Integer = DirectCast(sender, Control).Height - 1
+        Dim bisBreite As Integer = DirectCast(sender, Control).Width - 1
+        Dim bisHoehe As Integer = DirectCast(sender, Control).Height - 1
 
         Dim StartX = 0
 
         ' The gradient ends at twice the width, so the right edge reaches only about half way to
         ' white. Example: width 808 puts the end point at 1614.
-        Dim Verlauf As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(StartX + bisHoehe * 2, 0), DirectCast(sender, Control).BackColor, Color.White)
-        e.Graphics.FillRectangle(Verlauf, 0, 0, bisHoehe, bisBreite)
+        Dim Verlauf As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(StartX + bisBreite * 2, 0), DirectCast(sender, Control).BackColor, Color.White)
+        e.Graphics.FillRectangle(Verlauf, 0, 0, bisBreite, bisHoehe)
         Verlauf.Dispose()
 
     End Sub

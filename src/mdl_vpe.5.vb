@@ -63,7 +63,7 @@ Partial Module mdl_vpe
         If MitarbeiterVorwahl <> "" Then
             ' The average cash and the average non-cash amount per bill are added to give the
             ' basket average. Example: bills of 10 cash / 0 and 0 / 20 non-cash give 5 + 10 = 15.
-            ' With no matching bills AVG yields NULL, Synchron stays 0, and the header then
+            ' With no matching bills AVG yields NULL, WarenkorbSchnitt stays 0, and the header then
             ' reports that the period has no bookings.
             cmd.CommandText = "SELECT AVG(SummeBar) AS SummeBarMittelwert, AVG(SummeUnbar) AS SummeUnbarMittelwert FROM Rechnungen WHERE Bedienername = ? AND TagabNr=" & NachdruckTagabNr.ToString & " AND Datum BETWEEN #" & StartGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "# AND #" & EndGrenze.ToString("yyyy-MM-dd HH:mm:ss") & "#"
             cmd.Parameters.AddWithValue("@Bedienername", MitarbeiterVorwahl)
@@ -73,10 +73,10 @@ Partial Module mdl_vpe
 
         cnn.Open()
         rdr = cmd.ExecuteReader
-        Dim Synchron As Double = 0
+        Dim WarenkorbSchnitt As Double = 0
         While rdr.Read
             If IsDBNull(rdr!SummeBarMittelwert) = False Then
-                Synchron = rdr!SummeBarMittelwert + rdr!SummeUnBarMittelwert
+                WarenkorbSchnitt = rdr!SummeBarMittelwert + rdr!SummeUnBarMittelwert
             End If
         End While
         rdr.Close()
@@ -393,7 +393,7 @@ Partial Module mdl_vpe
         End If
 
         'Header
-        If Synchron = 0 Then
+        If WarenkorbSchnitt = 0 Then
             VPEReport.SetFont("Arial", 16)
             VPEReport.TextBold = True
             VPEReport.TextItalic = False
@@ -835,7 +835,7 @@ Partial Module mdl_vpe
             VPEReport.TextAlignment = TextAlignment.Left
             VPEReport.WriteBox(x, RenderHoehe, 19, VpeControl.VFREE, "Warenkorb Schnitt:")
             VPEReport.TextAlignment = TextAlignment.Right
-            VPEReport.WriteBox(x, RenderHoehe, y, VpeControl.VFREE, FormatNumber(Synchron, 2))
+            VPEReport.WriteBox(x, RenderHoehe, y, VpeControl.VFREE, FormatNumber(WarenkorbSchnitt, 2))
             VPEReport.TextAlignment = TextAlignment.Left
 
             RenderHoehe = RenderHoehe + VPEReport.nHeight

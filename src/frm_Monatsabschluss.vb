@@ -383,15 +383,15 @@ Public Class frm_Monatsabschluss
         ' Width and height are reduced by 1 so the border rectangle stays inside the client area.
         Dim Breite As Integer = CType(sender, Control).Width - 1
         Dim Hoehe As Integer = CType(sender, Control).Height - 1
-        Dim LeftTest As Integer = 0
-        Dim TopTest As Integer = 0
+        Dim Links As Integer = 0
+        Dim Oben As Integer = 0
 
         ' x, y, Breite, Höhe
-        Using Pinsel As New Drawing2D.LinearGradientBrush(New Point(LeftTest, TopTest), New Point(LeftTest + Breite * 2, TopTest), CType(sender, Control).BackColor, Color.White)
-            e.Graphics.FillRectangle(Pinsel, LeftTest, TopTest, Breite, Hoehe)
+        Using Pinsel As New Drawing2D.LinearGradientBrush(New Point(Links, Oben), New Point(Links + Breite * 2, Oben), CType(sender, Control).BackColor, Color.White)
+            e.Graphics.FillRectangle(Pinsel, Links, Oben, Breite, Hoehe)
         End Using
         Using Stift As New Pen(Color.Gray, 1)
-            e.Graphics.DrawRectangle(Stift, New Rectangle(LeftTest, TopTest, Breite, Hoehe))
+            e.Graphics.DrawRectangle(Stift, New Rectangle(Links, Oben, Breite, Hoehe))
         End Using
 
     End Sub

@@ -17,11 +17,11 @@ Public Class frm_update
     End Sub
 
     Private Sub client_ProgressChanged(sender As Object, e As Net.DownloadProgressChangedEventArgs)
-        Dim empfangen As Double = Double.Parse(e.BytesReceived.ToString())
-        Dim gesamt As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        Dim empfangen As Double = e.BytesReceived
+        Dim gesamt As Double = e.TotalBytesToReceive
         If gesamt <= 0 Then Exit Sub
         Dim prozentual As Double = empfangen / gesamt * 100
-        ProgressBar1.Value = Integer.Parse(Math.Truncate(prozentual).ToString())
+        ProgressBar1.Value = CInt(Math.Truncate(prozentual))
     End Sub
 
     Private Sub client_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)

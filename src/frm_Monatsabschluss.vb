@@ -220,7 +220,7 @@ Public Class frm_Monatsabschluss
             SchreibeAenderungsProtokollEintrag(1, Global_MonatAbSumme, 0, 0, "Period. Zwischenbericht " + VonTagAbNummer.ToString + " - " + BisTagAbNummer.ToString, 0, 0)
             Report.Device = ComboBox_drucker.Text
             ' The check only warns; printing continues even with a short page.
-            If CheckBox_Bondrucker.Checked = True And CDbl(Report.DevPhysPageHeight.ToString) < 100 Then MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" + vbCrLf + vbCrLf + "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight < 100 Then MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" + vbCrLf + vbCrLf + "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Report.PrintDoc(False)
             If btn_erstellen.Enabled = True Then MessageBox.Show("Bitte beachten Sie, dass dies noch" + vbCrLf + vbCrLf + "### KEIN PERIODISCHER ABSCHLUSS ###" + vbCrLf + vbCrLf + "ist, sondern nur eine Vorinformation. Um den Periodenabschluss zu starten klicken Sie nach Auswahl der Tage (oben) auf die große rote Taste (links).", "Dies ist noch kein Periodenabschluss", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -295,7 +295,7 @@ Public Class frm_Monatsabschluss
         MonatsabschlussDruck(Report, Panel_vorschau, VonTagAbNummer, BisTagAbNummer, 1, MonatabNr, True, ComboBox_bon.Text, "Umsaetze.mdb")
         VerbucheMonatsabschluss(VonTagAbNummer, BisTagAbNummer, MonatabNr)
         Report.Device = ComboBox_bon.Text
-        If CheckBox_Bondrucker.Checked = True And CDbl(Report.DevPhysPageHeight.ToString) < 100 Then MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" + vbCrLf + vbCrLf + "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight < 100 Then MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" + vbCrLf + vbCrLf + "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Report.PrintDoc(False)
         ' The archive name depends only on the period number.

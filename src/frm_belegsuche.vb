@@ -595,7 +595,7 @@ Public Class frm_belegsuche
 
         Report.Device = ComboBox_drucker.Text
         ' This only warns; printing goes ahead either way.
-        If CheckBox_Bondrucker.Checked = True And CDbl(Report.DevPhysPageHeight.ToString) < 100 Then
+        If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight < 100 Then
             MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" & vbCrLf & vbCrLf & "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         Report.PrintDoc(False)

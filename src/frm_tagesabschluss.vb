@@ -366,7 +366,7 @@ Public Class frm_tagesabschluss
             Report.Device = Me.ComboBox_drucker.Text
 
             ' The warning depends on the device set just above.
-            If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight.ToString < 100 Then
+            If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight < 100 Then
                 MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" & vbNewLine & vbNewLine & "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
@@ -502,7 +502,7 @@ Public Class frm_tagesabschluss
             Report.Device = Me.ComboBox_bon.Text
 
             ' This only warns. Printing continues either way.
-            If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight.ToString < 100 Then
+            If CheckBox_Bondrucker.Checked = True And Report.DevPhysPageHeight < 100 Then
                 MessageBox.Show("Bitte stellen Sie das Papierformat Ihres Bondruckers auf die längste Länge (meist 3276mm), damit der vollständige Report gedruckt werden kann!" & vbNewLine & vbNewLine & "Möglicherweise wird dieser Report nicht vollständig gedruckt!", "Papierformat falsch", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 

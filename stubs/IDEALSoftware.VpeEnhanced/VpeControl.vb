@@ -197,18 +197,22 @@ Namespace IDEALSoftware.VpeEnhanced
             If _open Then _pages(_pages.Count - 1).Add(it)
         End Sub
 
-        Public Sub WriteBox(x As Double, y As Double, x2 As Double, y2 As Double, Text As String)
+        ' A text box; a free bottom edge (VFREE) is set to the height the text needs.
+        Private Function TextItem(x As Double, y As Double, x2 As Double, y2 As Double, Text As String) As Item
             Dim it = NewItem(Kind.Text, x, y, x2, y2)
             it.Text = If(Text, "")
             If y2 = VFREE Then it.Y2 = y + MeasureHeight(it)
-            Add(it)
+            Return it
+        End Function
+
+        Public Sub WriteBox(x As Double, y As Double, x2 As Double, y2 As Double, Text As String)
+            Add(TextItem(x, y, x2, y2, Text))
         End Sub
 
         ' Measures a box as WriteBox would write it, without putting it on the page.
         Public Sub RenderBox(x As Double, y As Double, x2 As Double, y2 As Double, Text As String)
-            Dim it = NewItem(Kind.Text, x, y, x2, y2)
-            it.Text = If(Text, "")
-            _renderHeight = If(y2 = VFREE, MeasureHeight(it), y2 - y)
+            Dim it = TextItem(x, y, x2, y2, Text)
+            _renderHeight = it.Y2 - it.Y
         End Sub
 
         ' Height in cm of the box last measured by RenderBox.

@@ -679,16 +679,16 @@ Public Class frm_belegsuche
             RichTextBox1.Text &= vbNewLine
 
             For i As Integer = 0 To DataGridView_Umsaetze.Rows.Count - 1
-                If DataGridView_Umsaetze.Rows.Item(i).Cells(14).Value Is DBNull.Value = False Then
+                If DataGridView_Umsaetze.Rows.Item(i).Cells(15).Value Is DBNull.Value = False Then
                     Summe19ProzentMWSt += CDbl(DataGridView_Umsaetze.Rows.Item(i).Cells(15).Value)
                 End If
-                If DataGridView_Umsaetze.Rows.Item(i).Cells(15).Value Is DBNull.Value = False Then
+                If DataGridView_Umsaetze.Rows.Item(i).Cells(16).Value Is DBNull.Value = False Then
                     Summe7ProzentMWSt += CDbl(DataGridView_Umsaetze.Rows.Item(i).Cells(16).Value)
                 End If
-                If DataGridView_Umsaetze.Rows.Item(i).Cells(16).Value Is DBNull.Value = False Then
+                If DataGridView_Umsaetze.Rows.Item(i).Cells(17).Value Is DBNull.Value = False Then
                     SummeSteuersatz3 += CDbl(DataGridView_Umsaetze.Rows.Item(i).Cells(17).Value)
                 End If
-                If DataGridView_Umsaetze.Rows.Item(i).Cells(17).Value Is DBNull.Value = False Then
+                If DataGridView_Umsaetze.Rows.Item(i).Cells(18).Value Is DBNull.Value = False Then
                     SummeSteuersatz4 += CDbl(DataGridView_Umsaetze.Rows.Item(i).Cells(18).Value)
                 End If
             Next

@@ -325,7 +325,8 @@ Public Class BerichteTests
     <Fact>
     Public Sub Belegsuche_fuehrt_eigene_lesende_Abfrage_aus_und_sperrt_schreibende()
         Verkaufe(Today.AddHours(8), Today.AddHours(9), Today.AddHours(10))
-        Dim Gelesen = 0, NachSperre = 0
+        Sql("UPDATE Rechnungen SET SummeA = NULL WHERE Rechnungsnummer = 2") ' an empty tax-rate column
+        Dim Gelesen = 0, NachSperre = 0, Summen = ""
 
         ImBackoffice(Function(b) b.btn_ErweiterteBelegsuche, "frm_belegsuche",
             Sub(f)
@@ -333,12 +334,15 @@ Public Class BerichteTests
                 Eingabe("SELECT * FROM Rechnungen WHERE SummeBar > 15")
                 B.btn_EigeneSQLAbfrage.PerformClick()
                 Gelesen = B.DataGridView_Umsaetze.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+                B.btn_Summen.PerformClick()
+                Summen = B.RichTextBox1.Text
                 Eingabe("DELETE FROM Rechnungen WHERE Rechnungsnummer = 1")
                 B.btn_EigeneSQLAbfrage.PerformClick()
                 NachSperre = B.DataGridView_Umsaetze.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
             End Sub)
 
         Assert.Equal(2, Gelesen)
+        Assert.Contains("Summe 20,00% brutto:  50,00", Summen)
         Assert.Contains("Nicht erlaubt: Manipulative Abfragen sind in dieser Datenbank nicht erlaubt. Verwenden Sie nur lesende Abfragen!", Meldungen)
         Assert.Equal(2, NachSperre)
         Assert.Equal(3L, CLng(Sql("SELECT COUNT(*) FROM Rechnungen")))

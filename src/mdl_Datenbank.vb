@@ -177,15 +177,20 @@ Module mdl_Datenbank
             Warte(2)
             Verb.Open()
         End Try
+        ' The UPDATE and the SELECT run in one transaction, so no other station can raise the
+        ' number between them.
+        Dim Transaktion As OleDbTransaction = Verb.BeginTransaction()
         ' Hochzählen der Rechnungsnummer und  hinzufügen der Kasse, von der der Datenzugriff stattgefunden hat (geht jetzt auch ohne Leerzeichen)
         SQLstr = "UPDATE Rechnungsnummer SET Rechnungsnummer = Rechnungsnummer +1 , LetzteStationImZugriff=?"
         Befehl = New OleDbCommand(SQLstr, Verb)
+        Befehl.Transaction = Transaktion
         Befehl.Parameters.AddWithValue("@Station", Kassennummer)
         Befehl.ExecuteNonQuery()  'Nummer erhöhen
 
         'Hole die neue Rechnungsnummer anhand des Eintrags der eigenen Kasse
         SQLstr = "SELECT Rechnungsnummer FROM Rechnungsnummer WHERE LetzteStationImZugriff=?"
         Befehl = New OleDbCommand(SQLstr, Verb)
+        Befehl.Transaction = Transaktion
         Befehl.Parameters.AddWithValue("@Station", Kassennummer)
         ' The retry here runs immediately, without waiting.
         Try
@@ -200,10 +205,7 @@ Module mdl_Datenbank
             End Try
         End Try
 
-        ' Zero means no row still carries this station's key, because another terminal updated it
-        ' between the UPDATE and the SELECT. The current number minus one is then used. For
-        ' example, this station raises 100 to 101 and another raises it to 102, so 102 - 1 = 101
-        ' is returned.
+        ' Zero means no row carries this station's key. The current number minus one is then used.
         If rv = 0 Then
             ' Um Irritationen beim Bediener zu vermeiden:
             ' Wenn Kassenkennung nicht korrekt den anderen Kassen zugewiesen war, kann es sein, dass kein Eintrag dieser Kasse in der
@@ -211,12 +213,14 @@ Module mdl_Datenbank
             SQLstr = "SELECT Rechnungsnummer FROM Rechnungsnummer"
             'Holen der letzten Nummer vor der Erhöhung:
             Befehl = New OleDbCommand(SQLstr, Verb)
+            Befehl.Transaction = Transaktion
             rv = Befehl.ExecuteScalar()
             ' Rechnungsnummer 1 niedriger als die aktuell hochgesetzte zugewiesen:
             rv -= 1
             ErrorLog("Doppelter Datenbankzugriff auf Rechnungsnummer " & rv.ToString & " wurde zugewiesen")
 
         End If
+        Transaktion.Commit()
         Verb.Close()
         Return rv
     End Function

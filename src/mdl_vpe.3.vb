@@ -103,7 +103,8 @@ Partial Module mdl_vpe
             End With
         End If
 
-        If Rechnungsdaten.ZimmerBuchungsNummer <> "" And Not Zahlungsarten(NummerFormular).Infoprint Then
+        ' Payment type 1 is the one Abrechnung fills for this receipt.
+        If Rechnungsdaten.ZimmerBuchungsNummer <> "" And Not Zahlungsarten(1).Infoprint Then
             RenderHoehe = RenderHoehe + 0.6
             Report.TextAlignment = TextAlignment.Center
             Call Report.WriteBox(0, RenderHoehe, 7.2, VpeControl.VFREE, "Zimmerbuchung: " & Rechnungsdaten.ZimmerGast & " (" & Rechnungsdaten.ZimmerBuchungsNummer & ")")

@@ -187,7 +187,7 @@ Module mdl_EFSTA
 
 
         Catch ex As Exception
-            EFSTA_NichtGefunden = False
+            EFSTA_NichtGefunden = True
 
             MessageBox.Show("Registeradresse: http://" & My.Settings.EFSTA_IP & "/state" &
                             vbNewLine & "Fehler: " & ex.Message, "EFSTA-Register STATE-Abfrage Fehler",
@@ -315,9 +315,9 @@ Module mdl_EFSTA
             MessageBox.Show("Fehler beim Exportieren der JSON Daten: " & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Dim ms As MemoryStream = New MemoryStream()
 
-            ' An empty array is still written below. If the failure came before DateiName was set,
-            ' the target is the folder itself and the write fails into the second message.
+            ' Nothing is written, so an earlier export in Zielordner stays.
             rawData = ms.ToArray()
+            Exit Sub
         End Try
 
         Try

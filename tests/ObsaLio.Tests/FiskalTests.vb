@@ -99,16 +99,31 @@ Public Class FiskalTests
         Directory.CreateDirectory(Ziel)
         Einstellungen.DatensicherungsPfad = Ziel
         Bearbeiter("DialogForm") = Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        ' A register that drops the connection in the middle of the export.
+        Dim Abbrechend As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        Abbrechend.Start()
+        Dim Abbruch = Threading.Tasks.Task.Run(Sub()
+                                                   Using Verbindung = Abbrechend.AcceptTcpClient(), Leser As New StreamReader(Verbindung.GetStream())
+                                                       Do While Leser.ReadLine() <> "" : Loop
+                                                       Dim Anfang = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: application/json" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & "5" & vbCrLf & "{""a"":" & vbCrLf)
+                                                       Verbindung.GetStream().Write(Anfang, 0, Anfang.Length)
+                                                   End Using
+                                               End Sub)
 
         InDerFiskalkonfiguration(Sub(K)
                                      K.Button_test.PerformClick()
                                      K.btn_EFSTAProtokoll.PerformClick()
+                                     Einstellungen.EFSTA_Port = CType(Abbrechend.LocalEndpoint, IPEndPoint).Port.ToString
+                                     K.btn_EFSTAProtokoll.PerformClick()
                                  End Sub)
+        Abbruch.Wait()
+        Abbrechend.Stop()
 
         Assert.Contains(Meldungen, Function(m) m.StartsWith("Test-Ergebnis: EFSTA Signatur OK (OK)."))
         Assert.Equal("EFSTA Testsignatur OK", CStr(Sql("SELECT Logeintrag FROM Protokoll WHERE Logeintrag LIKE 'EFSTA Testsignatur%'", "Protokoll.mdb")))
         Dim Dep = File.ReadAllText(Path.Combine(Ziel, "DEP_" & Kasse & ".json"))
         Assert.Contains("""NF"":""Konfigurationstest""", Dep)
+        Assert.Contains(Meldungen, Function(m) m.StartsWith("Fehler: Fehler beim Exportieren der JSON Daten: "))
         Assert.Contains("DEP Export vollständig: Das Datenerfassungsprotokoll 'DEP.json' wurde unter " & Ziel & " im JSON Format gespeichert.", Meldungen)
     End Sub
 

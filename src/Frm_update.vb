@@ -9,7 +9,7 @@ Public Class frm_update
         Dim Download As New Net.WebClient
         AddHandler Download.DownloadProgressChanged, AddressOf client_ProgressChanged
         AddHandler Download.DownloadFileCompleted, AddressOf client_DownloadCompleted
-        Download.DownloadFileAsync(New Uri("http://www.updates.example/download/ObsaLioSetup.exe"), documentspath)
+        Download.DownloadFileAsync(New Uri("https://www.updates.example/download/ObsaLioSetup.exe"), documentspath)
     End Sub
 
     Private Sub frm_update_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -315,8 +315,8 @@ Module mdl_EFSTA
             MessageBox.Show("Fehler beim Exportieren der JSON Daten: " & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Dim ms As MemoryStream = New MemoryStream()
 
-            ' Nothing is written, so an earlier export in Zielordner stays.
             rawData = ms.ToArray()
+            ' Nothing is written, so an earlier export in Zielordner stays.
             Exit Sub
         End Try
 
